@@ -27,8 +27,8 @@ Partial Class ReinVerwalt
         Me.Label7 = New System.Windows.Forms.Label
         Me.Panel3 = New System.Windows.Forms.Panel
         Me.Label3 = New System.Windows.Forms.Label
-        Me.dgReinBer = New TORTERIO.TORTERIO_DataGridView
-        Me.colDel = New TORTERIO.TORTERIO_LinkColumn
+        Me.dgReinBer = New ISH.ISH_DataGridView
+        Me.colDel = New ISH.ISH_LinkColumn
         Me.colFirma = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
@@ -115,7 +115,7 @@ Partial Class ReinVerwalt
         '
         Me.Panel3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel3.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel3.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel3.Location = New System.Drawing.Point(6, 119)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(497, 3)
@@ -276,9 +276,9 @@ Partial Class ReinVerwalt
     Friend WithEvents tpKat As System.Windows.Forms.TabPage
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents dgReinBer As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgReinBer As ISH.ISH_DataGridView
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents colDel As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents colDel As ISH.ISH_LinkColumn
     Friend WithEvents colFirma As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents panFirmaCont As System.Windows.Forms.Panel
     Friend WithEvents panFirma As System.Windows.Forms.Panel

@@ -32,12 +32,12 @@ Partial Class ucVer_Cond
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.dgCond = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgCond = New ISH.ISH_DataGridView()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.cmdAddCondition = New System.Windows.Forms.Button()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtCondName = New System.Windows.Forms.TextBox()
-        Me.dgCondKat = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgCondKat = New ISH.ISH_DataGridView()
         Me.colCKAt = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colPM2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colCChangeDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -55,8 +55,8 @@ Partial Class ucVer_Cond
         Me.cmdKatSave = New System.Windows.Forms.Button()
         Me.cmdZuw = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
-        Me.hlp = New TORTERIO.BLL.TORTERIOHelpProvider()
-        Me.colDelete = New TORTERIO.TORTERIO_LinkColumn()
+        Me.hlp = New ISH.BLL.ISHHelpProvider()
+        Me.colDelete = New ISH.ISH_LinkColumn()
         Me.colName = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colBeschr = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colCreateDT = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -123,7 +123,7 @@ Partial Class ucVer_Cond
         '
         Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel1.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel1.Location = New System.Drawing.Point(4, 31)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(470, 3)
@@ -191,7 +191,7 @@ Partial Class ucVer_Cond
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(4, 30)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(470, 3)
@@ -374,7 +374,7 @@ Partial Class ucVer_Cond
         '
         Me.Panel3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel3.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel3.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel3.Location = New System.Drawing.Point(4, 231)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(470, 3)
@@ -574,12 +574,12 @@ Partial Class ucVer_Cond
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents dgCond As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgCond As ISH.ISH_DataGridView
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents cmdAddCondition As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtCondName As System.Windows.Forms.TextBox
-    Friend WithEvents dgCondKat As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgCondKat As ISH.ISH_DataGridView
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
@@ -598,7 +598,7 @@ Partial Class ucVer_Cond
     Friend WithEvents colCID As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents hlp As System.Windows.Forms.HelpProvider
-    Friend WithEvents colDelete As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents colDelete As ISH.ISH_LinkColumn
     Friend WithEvents colName As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colBeschr As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colCreateDT As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
-Imports TORTERIO
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.BLL
+Imports ISH
+Imports ISH.XMLStructure
+Imports ISH.BLL
 
 ''' <summary>
 ''' Screen for one firm's conditions (upper grid) and the per-category prices of the selected
@@ -10,7 +10,7 @@ Imports TORTERIO.BLL
 Public Class ucVer_Cond
     Implements IDataChanged
 
-    Private m_datasource As TORTERIODataSource
+    Private m_datasource As ISHDataSource
     Private m_FirmaId As Integer
     ''' <summary>
     ''' Holds the ID of the selected or newly added condition; FillCondKat filters COND_ID by it and
@@ -21,7 +21,7 @@ Public Class ucVer_Cond
     Private m_dtCondsChanged As Boolean = False
     Private m_dtCondKat As DataTable
     Private m_dtCondKatChanged As Boolean = False
-    Private m_SecPol As DRARALIOSecurityPolicy
+    Private m_SecPol As LROOESecurityPolicy
 
     ''' <summary>
     ''' While condition edits are pending, adding is blocked, because adding reloads m_dtConds
@@ -54,7 +54,7 @@ Public Class ucVer_Cond
     ''' <summary>
     ''' FirmaId limits every query on this screen; SecPol decides column visibility and edit rights.
     ''' </summary>
-    Public Sub New(ByVal dslrooe As TORTERIODataSource, ByVal FirmaId As Integer, ByVal SecPol As DRARALIOSecurityPolicy)
+    Public Sub New(ByVal dslrooe As ISHDataSource, ByVal FirmaId As Integer, ByVal SecPol As LROOESecurityPolicy)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -64,7 +64,7 @@ Public Class ucVer_Cond
         m_FirmaId = FirmaId
         m_SecPol = SecPol
 
-        CType(hlp, TORTERIOHelpProvider).InitializeHelpNamespaceFromType(GetType(ZuweiRein))
+        CType(hlp, ISHHelpProvider).InitializeHelpNamespaceFromType(GetType(ZuweiRein))
 
     End Sub
 
@@ -160,7 +160,7 @@ Public Class ucVer_Cond
                             MyConUpa.AddDataParameter("kat_id", dr("reinkat_id"))
                             MyConUpa.AddDataParameter("pm2", 0)
                             MyConUpa.AddDataParameter("changedate", Now)
-                            MyConUpa.AddDataParameter("changeuid", DRARALIOSecurityProvider.CurrentUser.ID)
+                            MyConUpa.AddDataParameter("changeuid", LROOESecurityProvider.CurrentUser.ID)
                             MyConUpa.PerformInsert()
                         Next
                         MsgBox("Es wurden Kategorien (" & InsKatDt.Rows.Count & ") hinzugefügt", MsgBoxStyle.Information)
@@ -264,7 +264,7 @@ Public Class ucVer_Cond
             cmd.Parameters.Add(m_datasource.GetNewParameter("beschr", ""))
             cmd.Parameters.Add(m_datasource.GetNewParameter("createdt", Format(Now, My.Resources.DBDateFormat)))
             cmd.Parameters.Add(m_datasource.GetNewParameter("changedt", Format(Now, My.Resources.DBDateFormat)))
-            cmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", DRARALIOSecurityProvider.CurrentUser.ID))
+            cmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", LROOESecurityProvider.CurrentUser.ID))
 
             cmd.ExecuteNonQuery()
 
@@ -326,7 +326,7 @@ Public Class ucVer_Cond
     End Function
 
     Private Function CondUIDEqualsUID(ByVal RowIndex As Integer) As Boolean
-        CondUIDEqualsUID = CondUID(RowIndex) = DRARALIOSecurityProvider.CurrentUser.ID
+        CondUIDEqualsUID = CondUID(RowIndex) = LROOESecurityProvider.CurrentUser.ID
     End Function
 
     Private Sub FillCondKat()
@@ -373,7 +373,7 @@ Public Class ucVer_Cond
 
             dtKat = m_datasource.RunQuery("SELECT REINKAT_ID FROM T_REINKAT")
 
-            Dim sQuery As String = "INSERT INTO T_REIN_FIRMA_COND_KAT (FIRMA_ID,COND_ID,KAT_ID,PM2,ChangeDate,ChangeUID) VALUES (" & m_FirmaId & "," & m_CondKatId & ",@katid,@pm2,'" & Format(Now, My.Resources.DBDateFormat) & "','" & DRARALIOSecurityProvider.CurrentUser.ID & "')"
+            Dim sQuery As String = "INSERT INTO T_REIN_FIRMA_COND_KAT (FIRMA_ID,COND_ID,KAT_ID,PM2,ChangeDate,ChangeUID) VALUES (" & m_FirmaId & "," & m_CondKatId & ",@katid,@pm2,'" & Format(Now, My.Resources.DBDateFormat) & "','" & LROOESecurityProvider.CurrentUser.ID & "')"
 
             cmd.Parameters.Add(m_datasource.GetNewParameter("pm2", txtPM2.Text))
 

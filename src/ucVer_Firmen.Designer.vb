@@ -40,8 +40,8 @@
         Me.chkIntExtFirma = New System.Windows.Forms.CheckBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.txtName = New System.Windows.Forms.TextBox
-        Me.dgFirmen = New TORTERIO.TORTERIO_DataGridView
-        Me.colFdelete = New TORTERIO.TORTERIO_LinkColumn
+        Me.dgFirmen = New ISH.ISH_DataGridView
+        Me.colFdelete = New ISH.ISH_LinkColumn
         Me.colFFirma = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colFBeschr = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colFExtern = New System.Windows.Forms.DataGridViewCheckBoxColumn
@@ -49,10 +49,10 @@
         Me.colChangeDT = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colChangeUID = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colChangeUIDView = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.colDoc = New TORTERIO.TORTERIO_LinkColumn
+        Me.colDoc = New ISH.ISH_LinkColumn
         Me.colFID = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.colFill = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.hlp = New TORTERIO.BLL.TORTERIOHelpProvider
+        Me.hlp = New ISH.BLL.ISHHelpProvider
         Me.panMain.SuspendLayout()
         CType(Me.dgFirmen, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -158,7 +158,7 @@
         '
         Me.Panel3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel3.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel3.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel3.Location = New System.Drawing.Point(5, 431)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(446, 3)
@@ -188,7 +188,7 @@
         '
         Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel1.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel1.Location = New System.Drawing.Point(5, 173)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(446, 3)
@@ -234,7 +234,7 @@
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(6, 40)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(446, 3)
@@ -429,8 +429,8 @@
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents txtName As System.Windows.Forms.TextBox
     Friend WithEvents cmdAddFirma As System.Windows.Forms.Button
-    Friend WithEvents dgFirmen As TORTERIO.TORTERIO_DataGridView
-    Friend WithEvents colFdelete As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents dgFirmen As ISH.ISH_DataGridView
+    Friend WithEvents colFdelete As ISH.ISH_LinkColumn
     Friend WithEvents colFFirma As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFBeschr As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFExtern As System.Windows.Forms.DataGridViewCheckBoxColumn
@@ -438,7 +438,7 @@
     Friend WithEvents colChangeDT As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colChangeUID As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colChangeUIDView As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents colDoc As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents colDoc As ISH.ISH_LinkColumn
     Friend WithEvents colFID As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFill As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents hlp As System.Windows.Forms.HelpProvider

@@ -1,23 +1,23 @@
-Imports TORTERIO.XMLStructure
+Imports ISH.XMLStructure
 
 Public Class ucVer_Firmen
     Implements IDataChanged
 
-    Private m_datasource As TORTERIODataSource
+    Private m_datasource As ISHDataSource
     Private m_dtFirmen As DataTable
-    Private m_secpol As DRARALIOSecurityPolicy
-    Private m_PlugInManager As TORTERIO.PlugInLib.PlugInManager
+    Private m_secpol As LROOESecurityPolicy
+    Private m_PlugInManager As ISH.PlugInLib.PlugInManager
     Private m_dtFirmaChanged As Boolean = False
     Private m_ucVer_Cond As ucVer_Cond
 
     Public Event Closing(ByVal sender As Object, ByVal e As EventArgs)
 
-    Public Sub New(ByVal dslrooe As TORTERIODataSource, ByVal PlugMag As TORTERIO.PlugInLib.PlugInManager)
+    Public Sub New(ByVal dslrooe As ISHDataSource, ByVal PlugMag As ISH.PlugInLib.PlugInManager)
         InitializeComponent()
         m_datasource = dslrooe
-        m_secpol = DRARALIOSecurityProvider.GetInheritedSecPolicy("Reinigungsmanagement")
+        m_secpol = LROOESecurityProvider.GetInheritedSecPolicy("Reinigungsmanagement")
         m_PlugInManager = PlugMag
-        CType(hlp, TORTERIO.BLL.TORTERIOHelpProvider).InitializeHelpNamespaceFromType(GetType(ZuweiRein))
+        CType(hlp, ISH.BLL.ISHHelpProvider).InitializeHelpNamespaceFromType(GetType(ZuweiRein))
 
     End Sub
 
@@ -107,7 +107,7 @@ Public Class ucVer_Firmen
                     ' An empty ID means no valid property plan is active, and documents cannot be
                     ' keyed without it.
                     If _LiegId <> [String].Empty Then
-                        Dim _secpol As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", _LiegId)
+                        Dim _secpol As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", _LiegId)
                         If _secpol.AllowRead OrElse _secpol.AllowWrite Then
                             ' The document key joins the property ID and the firm ID, e.g. "12"
                             ' and 7 give "12--7".
@@ -115,7 +115,7 @@ Public Class ucVer_Firmen
                             ' Write access to documents needs AllowWrite and ownership of the firm
                             ' row, or a group level of 100 or below. Any other reader gets
                             ' read-only access.
-                            Dim DocMag As New TORTERIO.BLL.DRARALIO.FDoc(m_datasource, m_PlugInManager, 100, 102, _ID, (_secpol.AllowWrite And RowUIDEqualsUID(e.RowIndex)) Or _secpol.GroupLevel <= 100)
+                            Dim DocMag As New ISH.BLL.LROOE.FDoc(m_datasource, m_PlugInManager, 100, 102, _ID, (_secpol.AllowWrite And RowUIDEqualsUID(e.RowIndex)) Or _secpol.GroupLevel <= 100)
                             ZuweiRein.SetDocServerProperties(DocMag)
                             DocMag.ShowAZColumn = False
                             DocMag.Text = "Dokumente - Reinigungsfirmen"
@@ -215,7 +215,7 @@ Public Class ucVer_Firmen
             thedbcmd.Parameters.Add(m_datasource.GetNewParameter("createdate", Format(Now, My.Resources.DBDateFormat)))
             thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changedate", Format(Now, My.Resources.DBDateFormat)))
             ' The creator becomes the owner that the edit and delete checks compare against.
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", DRARALIOSecurityProvider.CurrentUser.ID))
+            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", LROOESecurityProvider.CurrentUser.ID))
             thedbcmd.ExecuteNonQuery()
             m_datasource.CloseConnection()
             MsgBox("Firma erfolgreich angelegt!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Firma anlegen...")
@@ -273,7 +273,7 @@ Public Class ucVer_Firmen
             ' Only users with a group level above 100 are checked. They may edit only rows whose
             ' ChangeUID equals their ID as a string.
             If m_secpol.GroupLevel > 100 Then
-                If DRARALIOSecurityProvider.CurrentUser.ID.ToString <> LowID Then
+                If LROOESecurityProvider.CurrentUser.ID.ToString <> LowID Then
                     MsgBox("Keine Berechtigung zum Ändern der Daten dieser Firma!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Berechtigung...")
                     e.Cancel = True
                 End If
@@ -299,7 +299,7 @@ Public Class ucVer_Firmen
 
     Private Function RowUIDEqualsUID(ByVal RowIndex As Integer) As Boolean
         Dim ExContent As Integer = RowUID(RowIndex)
-        Return (ExContent = DRARALIOSecurityProvider.CurrentUser.ID)
+        Return (ExContent = LROOESecurityProvider.CurrentUser.ID)
     End Function
 
     ''' <summary>

@@ -26,16 +26,16 @@ Partial Class ucVer_Kat
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.dgKat = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgKat = New ISH.ISH_DataGridView()
         Me.colReinKat = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colReinKatDef = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colM2ProStunde = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.colDoc = New TORTERIO.TORTERIO_LinkColumn()
+        Me.colDoc = New ISH.ISH_LinkColumn()
         Me.colID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colTaetigkeiten = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.cmdClose = New System.Windows.Forms.Button()
-        Me.hlp = New TORTERIO.BLL.TORTERIOHelpProvider()
+        Me.hlp = New ISH.BLL.ISHHelpProvider()
         Me.cmdAddKat = New System.Windows.Forms.Button()
         Me.cmdDeleteKat = New System.Windows.Forms.Button()
         CType(Me.dgKat, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -157,7 +157,7 @@ Partial Class ucVer_Kat
         '
         Me.Panel3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel3.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel3.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel3.Location = New System.Drawing.Point(3, 411)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(496, 3)
@@ -220,7 +220,7 @@ Partial Class ucVer_Kat
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents dgKat As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgKat As ISH.ISH_DataGridView
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents hlp As System.Windows.Forms.HelpProvider
@@ -229,7 +229,7 @@ Partial Class ucVer_Kat
     Friend WithEvents colReinKat As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colReinKatDef As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colM2ProStunde As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents colDoc As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents colDoc As ISH.ISH_LinkColumn
     Friend WithEvents colID As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colTaetigkeiten As System.Windows.Forms.DataGridViewTextBoxColumn
 

@@ -1,10 +1,10 @@
-Imports TORTERIO_Theming
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.PlugInLib
-Imports DRARALIOSecure
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.BLL.Reinigung
-Imports TORTERIO.BLL
+Imports ISH_Theming
+Imports ISH.XMLStructure
+Imports ISH.PlugInLib
+Imports LROOESecure
+Imports ISH.BLL.LROOE
+Imports ISH.BLL.Reinigung
+Imports ISH.BLL
 
 ''' <summary>
 ''' Lists cleaning categories in an editable grid. Edits are saved in bulk, while adding and
@@ -13,13 +13,13 @@ Imports TORTERIO.BLL
 Public Class ucVer_Kat
     Implements IDataChanged
 
-    Private m_datasource As TORTERIODataSource
+    Private m_datasource As ISHDataSource
     Private m_PlugInManager As PlugInManager
 
     Private m_dtReinKat As Data.DataTable
     Private m_dtReinKatChanged As Boolean = False
 
-    Public Sub New(ByVal dslrooe As TORTERIODataSource, ByVal PlugInManager As PlugInManager)
+    Public Sub New(ByVal dslrooe As ISHDataSource, ByVal PlugInManager As PlugInManager)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -145,7 +145,7 @@ Public Class ucVer_Kat
                 Dim LiegId As String = ZuweiRein.GetCurrentLiegId
                 ' An empty id means no property plan is active.
                 If LiegId <> String.Empty Then
-                    Dim secpol As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", LiegId)
+                    Dim secpol As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", LiegId)
                     ' Either right opens the documents. Only the write right allows changes.
                     If secpol.AllowRead OrElse secpol.AllowWrite Then
                         ' For example, property "L7" and category 12 give "L7--12".

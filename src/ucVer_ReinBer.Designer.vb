@@ -35,7 +35,7 @@ Partial Class ucVer_ReinBer
         Me.Label4 = New System.Windows.Forms.Label()
         Me.cmbObjekt = New System.Windows.Forms.ComboBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.dgReinBer = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgReinBer = New ISH.ISH_DataGridView()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.cmdAddBer = New System.Windows.Forms.Button()
         Me.cmbFirma = New System.Windows.Forms.ComboBox()
@@ -45,8 +45,8 @@ Partial Class ucVer_ReinBer
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdSave = New System.Windows.Forms.Button()
-        Me.hlp = New TORTERIO.BLL.TORTERIOHelpProvider()
-        Me.colDelete = New TORTERIO.TORTERIO_LinkColumn()
+        Me.hlp = New ISH.BLL.ISHHelpProvider()
+        Me.colDelete = New ISH.ISH_LinkColumn()
         Me.colReinBerID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colReinBer = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colFirma = New System.Windows.Forms.DataGridViewComboBoxColumn()
@@ -54,7 +54,7 @@ Partial Class ucVer_ReinBer
         Me.colPerson = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colPersonPNR = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colPersonZuw = New System.Windows.Forms.DataGridViewImageColumn()
-        Me.colDoc = New TORTERIO.TORTERIO_LinkColumn()
+        Me.colDoc = New ISH.ISH_LinkColumn()
         Me.colFill = New System.Windows.Forms.DataGridViewTextBoxColumn()
         CType(Me.dgReinBer, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -83,7 +83,7 @@ Partial Class ucVer_ReinBer
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel2.Location = New System.Drawing.Point(6, 30)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(498, 3)
@@ -165,7 +165,7 @@ Partial Class ucVer_ReinBer
         '
         Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel1.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel1.Location = New System.Drawing.Point(6, 110)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(498, 3)
@@ -212,7 +212,7 @@ Partial Class ucVer_ReinBer
         '
         Me.Panel3.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel3.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel3.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel3.Location = New System.Drawing.Point(6, 447)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(498, 3)
@@ -288,7 +288,7 @@ Partial Class ucVer_ReinBer
         '
         Me.Panel4.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel4.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel4.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.Panel4.Location = New System.Drawing.Point(5, 192)
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(498, 3)
@@ -445,7 +445,7 @@ Partial Class ucVer_ReinBer
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents cmbObjekt As System.Windows.Forms.ComboBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents dgReinBer As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgReinBer As ISH.ISH_DataGridView
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents cmdAddBer As System.Windows.Forms.Button
     Friend WithEvents cmbFirma As System.Windows.Forms.ComboBox
@@ -455,8 +455,8 @@ Partial Class ucVer_ReinBer
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
-    Friend WithEvents hlp As TORTERIO.BLL.TORTERIOHelpProvider
-    Friend WithEvents colDelete As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents hlp As ISH.BLL.ISHHelpProvider
+    Friend WithEvents colDelete As ISH.ISH_LinkColumn
     Friend WithEvents colReinBerID As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colReinBer As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFirma As System.Windows.Forms.DataGridViewComboBoxColumn
@@ -464,7 +464,7 @@ Partial Class ucVer_ReinBer
     Friend WithEvents colPerson As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colPersonPNR As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colPersonZuw As System.Windows.Forms.DataGridViewImageColumn
-    Friend WithEvents colDoc As TORTERIO.TORTERIO_LinkColumn
+    Friend WithEvents colDoc As ISH.ISH_LinkColumn
     Friend WithEvents colFill As System.Windows.Forms.DataGridViewTextBoxColumn
 
 End Class

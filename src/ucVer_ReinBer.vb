@@ -1,14 +1,14 @@
-Imports TORTERIO.XMLStructure
+Imports ISH.XMLStructure
 Imports System.Data
-Imports TORTERIO.PlugInLib
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.BLL.Reinigung.FMReinigungLayer
+Imports ISH.PlugInLib
+Imports ISH.BLL.LROOE
+Imports ISH.BLL.Reinigung.FMReinigungLayer
 
 Public Class ucVer_ReinBer
 
     Implements IDataChanged
 
-    Private m_datasource As TORTERIODataSource
+    Private m_datasource As ISHDataSource
     ''' <summary>
     ''' Shared, so every instance of this control reads and writes the same property and object ids.
     ''' </summary>
@@ -16,7 +16,7 @@ Public Class ucVer_ReinBer
     Private Shared m_ObjID As String
     Private m_dtReinBer As DataTable
     Private m_dtReinBerChanged As Boolean
-    Private m_SecPolicy As DRARALIOSecurityPolicy
+    Private m_SecPolicy As LROOESecurityPolicy
     Private m_PlugInManager As PlugInManager
 
     Public Event Closing(ByVal sender As Object, ByVal e As EventArgs)
@@ -24,7 +24,7 @@ Public Class ucVer_ReinBer
     ''' <summary>
     ''' When no LiegId is passed, both ids are taken from the name of the current plan file instead.
     ''' </summary>
-    Public Sub New(ByVal dslrooe As TORTERIODataSource, ByVal PlugMag As PlugInManager, Optional ByVal LiegId As String = "", Optional ByVal ObjId As String = "")
+    Public Sub New(ByVal dslrooe As ISHDataSource, ByVal PlugMag As PlugInManager, Optional ByVal LiegId As String = "", Optional ByVal ObjId As String = "")
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
 
@@ -37,7 +37,7 @@ Public Class ucVer_ReinBer
 
 
         If LiegId = String.Empty Then
-            Dim strTmpPlanDatei As String = TORTERIO.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.XMLPath
+            Dim strTmpPlanDatei As String = ISH.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.XMLPath
             strTmpPlanDatei = System.IO.Path.GetFileNameWithoutExtension(strTmpPlanDatei)
             ' The plan file name must start with six digits, a hyphen and three digits. For
             ' example, "123456-789_EG" gives LiegId "123456" and ObjID "789". Any other name
@@ -68,7 +68,7 @@ Public Class ucVer_ReinBer
         FillFirma()
         FillReinBer()
 
-        Dim strTmpArrIDs As String() = TORTERIO.BLL.Common.ObjectKeyProvider.GetObjIds_FromROOMs_Arr()
+        Dim strTmpArrIDs As String() = ISH.BLL.Common.ObjectKeyProvider.GetObjIds_FromROOMs_Arr()
 
         If strTmpArrIDs Is Nothing = False Then
 
@@ -172,7 +172,7 @@ Public Class ucVer_ReinBer
             Dim dtLiegenschaft As DataTable = m_datasource.RunQuery(strSQL)
 
 
-            Dim secPolicy As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy("Reinigungsmanagement")
+            Dim secPolicy As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicy("Reinigungsmanagement")
             ' Only above group level 100 is each property checked one by one. At 100 or below,
             ' every property is listed.
             If secPolicy.GroupLevel > 100 Then
@@ -187,8 +187,8 @@ Public Class ucVer_ReinBer
                 For Each drTmplieg As DataRow In dtLiegenschaft.Rows
                     ' If the policy lookup for a property throws, that property stays in the list.
                     Try
-                        Dim tmpSecPolicy As DRARALIOSecurityPolicy =
-                        DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", drTmplieg("LIEGID"))
+                        Dim tmpSecPolicy As LROOESecurityPolicy =
+                        LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", drTmplieg("LIEGID"))
                         If (tmpSecPolicy.AllowRead = False) Then
                             drToRemove.Add(drTmplieg)
                         End If
@@ -229,7 +229,7 @@ Public Class ucVer_ReinBer
 
             ' The key is LiegId & "-" & ObjID, for example "123456-789"; an ObjID of "000" stands
             ' for all objects.
-            m_dtReinBer = TORTERIO.BLL.Reinigung.FMReinigungLayer.GetReinBers(m_datasource, m_LiegId & "-" & m_ObjID)
+            m_dtReinBer = ISH.BLL.Reinigung.FMReinigungLayer.GetReinBers(m_datasource, m_LiegId & "-" & m_ObjID)
             dgReinBer.DataSource = m_dtReinBer
 
             ' Any edit or delete in the loaded table turns on save and cancel.
@@ -361,9 +361,9 @@ Public Class ucVer_ReinBer
 
             If m_ObjID = "000" Then
                 ' "000" has no object of its own, so the policy of the whole property is used.
-                m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId)
+                m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId)
             Else
-                m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId & "-" & m_ObjID)
+                m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId & "-" & m_ObjID)
             End If
 
             If m_SecPolicy.AllowRead Then
@@ -461,8 +461,8 @@ Public Class ucVer_ReinBer
                     Case DataRowState.Deleted
                         ' The current values of a deleted row cannot be read, so the id comes from
                         ' the Original version.
-                        TORTERIO.BLL.Reinigung.FMReinigungLayer.DeleteReinigungsbereich(m_datasource, drReinBer("reinber_id", DataRowVersion.Original))
-                        TORTERIO.BLL.Reinigung.FMReinigungLayer.DeleteReinigungsbereichZusatz(m_datasource, drReinBer("reinber_id", DataRowVersion.Original))
+                        ISH.BLL.Reinigung.FMReinigungLayer.DeleteReinigungsbereich(m_datasource, drReinBer("reinber_id", DataRowVersion.Original))
+                        ISH.BLL.Reinigung.FMReinigungLayer.DeleteReinigungsbereichZusatz(m_datasource, drReinBer("reinber_id", DataRowVersion.Original))
                     Case DataRowState.Modified
                         InsertUpdateReinigunsBereich(m_datasource, False, drReinBer("reinber_id").ToString, drReinBer("reinber_bez").ToString, m_LiegId & "-" & m_ObjID)
                         ' Older areas may have no extra record yet, so one is inserted instead of
@@ -556,7 +556,7 @@ Public Class ucVer_ReinBer
                 If strObjId <> String.Empty Then
 
                     ' Document access is checked at the property level, not for the object.
-                    Dim secpolOE As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId)
+                    Dim secpolOE As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId)
                     If secpolOE.AllowRead OrElse secpolOE.AllowWrite Then
                         'Falls OK ist, öffnen des Fremddokument-Fensters
                         'Dokumenten-Formular anzeigen
@@ -576,8 +576,8 @@ Public Class ucVer_ReinBer
                     MsgBox("Bitte wechseln Sie auf einen gültigen Plan einer Liegenschaft!", MsgBoxStyle.Exclamation, "Dokumente...")
                 End If
             ElseIf dgReinBer.Columns(e.ColumnIndex).Name = colPersonZuw.Name Then
-                Dim frmPersonSelector As TORTERIO.BLL.Persons.PersonSelector
-                frmPersonSelector = New TORTERIO.BLL.Persons.PersonSelector(dgReinBer.Rows(e.RowIndex).Cells(colPersonZuw.Name).Value.ToString, 5, m_datasource, "T_FMS_PERSON")
+                Dim frmPersonSelector As ISH.BLL.Persons.PersonSelector
+                frmPersonSelector = New ISH.BLL.Persons.PersonSelector(dgReinBer.Rows(e.RowIndex).Cells(colPersonZuw.Name).Value.ToString, 5, m_datasource, "T_FMS_PERSON")
                 frmPersonSelector.ShowVirtuellePersonen = True
                 If frmPersonSelector.ShowSelector(Nothing) = Windows.Forms.DialogResult.OK Then
                     ' The selected person numbers go into the hidden PERS_ID column and the names

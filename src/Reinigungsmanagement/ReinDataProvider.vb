@@ -169,7 +169,7 @@ Namespace Reinigungsmanagement
                         Dim dt As DataTable = FMVersionLayer.GetVersionBestandByBerIdAndRKVId(m_ds, 5, aFloorId.Substring(0, 6))
                         ' The policy is resolved per floor, so one floor of a document can be
                         ' published while another is refused.
-                        Dim CurSecPolKey = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend(ReinCategory, aFloorId)
+                        Dim CurSecPolKey = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(ReinCategory, aFloorId)
 
                         m_Log.Debug($"ReinDataProvider - Doc Policy: {CurSecPolKey.ToString}")
 

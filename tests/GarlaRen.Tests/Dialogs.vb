@@ -1,0 +1,49 @@
+''' <summary>
+''' Answers the message boxes and dialogs an action opens: a WinForms timer finds each new one
+''' among the open forms, records its text and hands it to the answer, which presses a button.
+''' </summary>
+Public Class Dialogs
+    Public ReadOnly Property Texts As New List(Of String)
+
+    ''' <summary>Runs Action; every message box it opens is answered by pressing Button (e.g. "Yes", "OK").</summary>
+    Public Shared Function Answer(ByVal Button As String, ByVal Action As Action) As Dialogs
+        Return Handle(Sub(f) Press(f, Button), Action)
+    End Function
+
+    ''' <summary>Runs Action; every dialog it opens is handed to Handler, which must close it.</summary>
+    Public Shared Function Handle(ByVal Handler As Action(Of Form), ByVal Action As Action) As Dialogs
+        Dim result As New Dialogs
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not before.Contains(f) AndAlso f.Modal AndAlso f.Visible Then
+                                           before.Add(f)
+                                           result.Texts.Add(TextOf(f))
+                                           Handler(f)
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            Action()
+        Finally
+            timer.Dispose()
+        End Try
+        Return result
+    End Function
+
+    ''' <summary>A message box's message (Mono keeps it in a field of its form), else the form's title.</summary>
+    Private Shared Function TextOf(ByVal f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(field Is Nothing, f.Text, CStr(field.GetValue(f)))
+    End Function
+
+    Public Shared Sub Press(ByVal f As Form, ByVal Button As String)
+        AllButtons(f).First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
+    End Sub
+
+    Private Shared Function AllButtons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) If(TypeOf x Is Button, {DirectCast(x, Button)}, AllButtons(x)))
+    End Function
+End Class

@@ -1,0 +1,178 @@
+Imports GarlaRen
+Imports ISH.BLL
+Imports ISH.BLL.Reinigung
+
+''' <summary>The jobs of the assignment panel ZuweiRein and its data provider, driven through the host window.</summary>
+Public Class ZuweiReinTests
+    ''' <summary>Two categories, an area of the object and one of the whole property, room 0001 assigned in the Bestand version.</summary>
+    Public Const Data As String = "INSERT INTO T_REINKAT (REINKAT_BEZ) VALUES ('Büro'), ('Flur');" &
+        "INSERT INTO T_REINBER VALUES (1, 'Nord', '123456-789'), (2, 'Alle', '123456-000');" &
+        "INSERT INTO T_RAUM_REINIGUNG (VERSION_ID, RKV_ID, GEWERK_ID, REINKAT_ID, REINBER_ID, RAUM_REIN_INT, RAUM_REIN_INT_EINHEIT, RAUM_REIN_AUFSCHLAG, " &
+        "CREATEDATE, CREATEUID, CHANGEDATE, CHANGEUID) VALUES (1, '123456-789-001-0001', 49, 1, 1, 2, 'WOECHENTLICH', 5, '2026-01-02', 1, '2026-01-02', 1);"
+    Private Const Room1 As String = "123456-789-001-0001"
+
+    Private Shared Sub FillFields(ByVal p As ZuweiRein, ByVal Interval As String)
+        p.cmbReinkat.SelectedIndex = 1
+        p.cmbReininterv.Text = Interval
+        p.cmbNebenReininterv.Text = "1"
+        p.cmbNebenReindauer.Text = "15"
+        p.txtZR_Zuschlag.Text = "10"
+    End Sub
+
+    <Fact>
+    Public Sub Load_FillsVersionsAndCategories_RegistersProviderAndPublishes()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            Assert.Equal("Bestand 2026 (Bestand)", p.cmbVersion.Text)
+            Assert.Equal(2, p.cmbVersion.Items.Count)
+            Assert.Equal(2, p.cmbReinkat.Items.Count)
+            Assert.True(h.Form.Manager.ElementsDataProviders.ContainsKey("REINManData"))
+            Assert.Equal("Ja", h.Published(Room1, "REINZuweisung"))
+            Assert.Equal("Nein", h.Published("123456-789-001-0002", "REINZuweisung"))
+            Assert.Equal("Reinigungsmanagement", h.Form.Controls.Find("panTop", True)(0).Controls.OfType(Of ISH.PlugInLib.ucHeader)().Single().Title)
+            Assert.False(p.lblNoDataSource.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Load_WithoutDataSourceOrReadRight()
+        Using h As New TestHost(UserName:="gast", SetupSql:="INSERT INTO ixUser VALUES (3, 'gast', 'Gustav Gast');")
+            Assert.False(h.Form.Plugin.Enabled)
+            Assert.Equal(Global.GarlaRen.My.Resources.strPlugInTitleNoRights, h.Form.Controls.Find("panTop", True)(0).Controls.OfType(Of ISH.PlugInLib.ucHeader)().Single().Title)
+        End Using
+        ISH.XMLStructure.XMLProject.ActiveProject = New ISH.XMLStructure.XMLProject()
+        Using f As New Host.HostForm(IO.Path.Combine(TestHost.SampleDir, "123456-789_EG.xml"))
+            f.Show()
+            Assert.True(f.Plugin.lblNoDataSource.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Selection_ShowsAssignment_MarksDifferences_HidesWhenEmpty()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            h.SelectRooms("0001")
+            Assert.True(p.panFL.Visible)
+            Assert.Equal("Ja", p.lblReinZuw.Text)
+            Assert.Equal("Büro", p.cmbReinkat.Text)
+            Assert.Equal("2", p.cmbReininterv.Text)
+            Assert.Equal("02.01.2026 00:00:00", p.lblReinDat.Text)
+            Assert.Equal("admin", p.lblReinUser.Text)
+            Assert.Equal(String.Empty, p.warnPro.GetError(p.cmbReinkat))
+
+            h.SelectRooms("0001", "0002")
+            Assert.Equal(Global.GarlaRen.My.Resources.strDiffWarnReinZuw, p.warnPro.GetError(p.cmbReinkat))
+            Assert.Equal(Global.GarlaRen.My.Resources.strDiffWarnReinZuw, p.warnPro.GetError(p.txtZR_Zuschlag))
+            Assert.Equal(String.Empty, p.warnPro.GetError(p.cmbNebenReindauerEinh))
+
+            h.SelectRooms("0002")
+            Assert.Equal("Nein", p.lblReinZuw.Text)
+            Assert.Equal(-1, p.cmbReinkat.SelectedIndex)
+            Assert.Equal("0", p.txtZR_Zuschlag.Text)
+
+            h.SelectRooms()
+            Assert.False(p.panFL.Visible)
+            Assert.True(p.lblNotSelected.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Selection_WithoutReadRightOnTheFloor()
+        Using h As New TestHost(SetupSql:="INSERT INTO ixRight (USER_ID, CATEGORY, RKV_KEY, ALLOWREAD, ALLOWWRITE, GROUPLEVEL) VALUES (1, 'Reinigungsmanagement', '123456-789-001', FALSE, FALSE, 100);")
+            h.SelectRooms("0001")
+            Assert.Equal("Keine Rechte zum Lesen!", h.Form.Plugin.lblReinZuw.Text)
+            Assert.False(h.Form.Plugin.panFL.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Zuweisen_RefusesNonNumbers_ThenInsertsAndUpdatesRows()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            h.SelectRooms("0001", "0002")
+            FillFields(p, "drei")
+            p.cmdZuw.PerformClick()
+            Assert.Equal(Global.GarlaRen.My.Resources.msgNumberErrPro, p.errPro.GetError(p.cmbReininterv))
+            Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG"))
+
+            FillFields(p, "3")
+            Dim d = Dialogs.Answer("OK", Sub() p.cmdZuw.PerformClick())
+            Assert.Equal({"Reinigungen wurden erfolgreich zugewiesen!"}, d.Texts)
+            Assert.Equal(String.Empty, p.errPro.GetError(p.cmbReininterv))
+            Assert.Equal(2L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG WHERE VERSION_ID=1 AND REINKAT_ID=2 AND RAUM_REIN_INT=3 AND RAUM_REIN_AUFSCHLAG=10"))
+            Assert.Equal(1, h.Scalar("SELECT CREATEUID FROM T_RAUM_REINIGUNG WHERE RKV_ID='123456-789-001-0002'"))
+            Assert.Equal("Ja", p.lblReinZuw.Text)
+            Assert.Equal("admin", p.lblReinUser.Text)
+            Assert.Equal("Flur", h.Published("123456-789-001-0002", "REINKat"))
+            Assert.Equal("Flur", h.Published(Room1, "REINKat"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZuweisungLoeschen_RemovesTheRoomsAssignment()
+        Using h As New TestHost(SetupSql:=Data)
+            h.SelectRooms("0001")
+            Dim d = Dialogs.Answer("OK", Sub() h.Form.Plugin.cmdZuwLoe.PerformClick())
+            Assert.Equal({"Reinigungen wurden erfolgreich gelöscht!"}, d.Texts)
+            Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG"))
+            Assert.Equal("Nein", h.Form.Plugin.lblReinZuw.Text)
+            Assert.Equal("Nein", h.Published(Room1, "REINZuweisung"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SingleField_ChangesOnlyThatField_ReportsRoomsWithoutRow()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            h.SelectRooms("0001", "0002")
+            p.cmbReinkat.SelectedIndex = 1
+            Dim d = Dialogs.Answer("OK", Sub() p.cmdKatZuw.PerformClick())
+            Assert.Equal({"Einige Element konnten nicht zugewiesen werden, da noch keine Grundzuweisung vorhanden ist."}, d.Texts)
+            Dim row As DataRow = h.Db.RunQuery("SELECT * FROM T_RAUM_REINIGUNG").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal(2, row("REINKAT_ID"))
+            Assert.Equal(2.0F, row("RAUM_REIN_INT"))
+            Assert.Equal(5.0, row("RAUM_REIN_AUFSCHLAG"))
+            Assert.Equal(1, row("REINBER_ID"))
+
+            h.SelectRooms("0001")
+            p.txtZR_Zuschlag.Text = "x"
+            p.cmdZuschlZuw.PerformClick()
+            Assert.Equal(Global.GarlaRen.My.Resources.msgNumberErrPro, p.errPro.GetError(p.txtZR_Zuschlag))
+            p.txtZR_Zuschlag.Text = "7"
+            d = Dialogs.Answer("OK", Sub() p.cmdZuschlZuw.PerformClick())
+            Assert.Equal({"Der Zuschlag wurde erfolgreich zugewiesen!"}, d.Texts)
+            Assert.Equal(7.0, h.Scalar("SELECT RAUM_REIN_AUFSCHLAG FROM T_RAUM_REINIGUNG"))
+            Assert.Equal(2, h.Scalar("SELECT REINKAT_ID FROM T_RAUM_REINIGUNG"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VersionChoice_KeepsVersion_PublishesAndShowsSelectionForIt()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            h.SelectRooms("0001")
+            p.cmbVersion.SelectedValue = 2
+            Assert.Equal(2, Global.GarlaRen.My.Settings.RVersion)
+            Assert.Equal("Nein", p.lblReinZuw.Text)
+            Assert.Equal("Nein", h.Published(Room1, "REINZuweisung"))
+            p.cmbVersion.SelectedValue = 1
+            Assert.Equal("Ja", p.lblReinZuw.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Versionsverwaltung_OpensWithRights_NewVersionAppearsInCombo()
+        Using h As New TestHost()
+            Dim allowNew As Boolean
+            Dialogs.Handle(Sub(f)
+                               Dim grid = DirectCast(f, FVersionAdmin).VersionAdmin
+                               allowNew = grid.AllowNew
+                               DirectCast(grid.DataSource, DataTable).Rows.Add(DBNull.Value, DBNull.Value, "Planung 2028", False)
+                               Dialogs.Press(f, "OK")
+                           End Sub, Sub() h.Form.Plugin.cmdVersion.PerformClick())
+            Assert.True(allowNew)
+            Assert.Equal(3, h.Form.Plugin.cmbVersion.Items.Count)
+            Assert.Equal(3L, h.Scalar("SELECT VERSION FROM FMVERSION WHERE NAME='Planung 2028'"))
+        End Using
+    End Sub
+End Class
