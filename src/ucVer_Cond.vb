@@ -175,9 +175,9 @@ Public Class ucVer_Cond
     End Sub
 
     Private Sub dgCond_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgCond.CellBeginEdit
-        ' Editing is cancelled unless the current user is the row's ChangeUID and the group level
-        ' is above 100.
-        e.Cancel = Not CondUIDEqualsUID(e.RowIndex) Or m_SecPol.GroupLevel <= 100
+        ' Editing is cancelled unless the current user is the row's ChangeUID or the group level
+        ' is 100 or below.
+        e.Cancel = Not (CondUIDEqualsUID(e.RowIndex) Or m_SecPol.GroupLevel <= 100)
     End Sub
 
     ''' <summary>

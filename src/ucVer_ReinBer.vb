@@ -577,7 +577,7 @@ Public Class ucVer_ReinBer
                 End If
             ElseIf dgReinBer.Columns(e.ColumnIndex).Name = colPersonZuw.Name Then
                 Dim frmPersonSelector As ISH.BLL.Persons.PersonSelector
-                frmPersonSelector = New ISH.BLL.Persons.PersonSelector(dgReinBer.Rows(e.RowIndex).Cells(colPersonZuw.Name).Value.ToString, 5, m_datasource, "T_FMS_PERSON")
+                frmPersonSelector = New ISH.BLL.Persons.PersonSelector(dgReinBer.Rows(e.RowIndex).Cells(colPersonPNR.Name).Value.ToString, 5, m_datasource, "T_FMS_PERSON")
                 frmPersonSelector.ShowVirtuellePersonen = True
                 If frmPersonSelector.ShowSelector(Nothing) = Windows.Forms.DialogResult.OK Then
                     ' The selected person numbers go into the hidden PERS_ID column and the names

@@ -5,9 +5,13 @@
 Public Class Dialogs
     Public ReadOnly Property Texts As New List(Of String)
 
-    ''' <summary>Runs Action; every message box it opens is answered by pressing Button (e.g. "Yes", "OK").</summary>
-    Public Shared Function Answer(ByVal Button As String, ByVal Action As Action) As Dialogs
-        Return Handle(Sub(f) Press(f, Button), Action)
+    ''' <summary>Runs Action; the message boxes it opens are answered by pressing Buttons in turn (e.g. "Yes", then "OK").</summary>
+    Public Shared Function Answer(ByVal Action As Action, ByVal ParamArray Buttons() As String) As Dialogs
+        Dim count As Integer = 0
+        Return Handle(Sub(f)
+                          Press(f, Buttons(Math.Min(count, Buttons.Length - 1)))
+                          count += 1
+                      End Sub, Action)
     End Function
 
     ''' <summary>Runs Action; every dialog it opens is handed to Handler, which must close it.</summary>
@@ -20,7 +24,12 @@ Public Class Dialogs
                                        If Not before.Contains(f) AndAlso f.Modal AndAlso f.Visible Then
                                            before.Add(f)
                                            result.Texts.Add(TextOf(f))
-                                           Handler(f)
+                                           Try
+                                               Handler(f)
+                                           Catch ex As Exception
+                                               f.Close()
+                                               Throw
+                                           End Try
                                        End If
                                    Next
                                End Sub

@@ -48,6 +48,27 @@ Public Class TestHost
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Clicks the content of a grid cell, as a user would.</summary>
+    Public Shared Sub ClickCell(ByVal Grid As DataGridView, ByVal Column As String, ByVal Row As Integer)
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(Grid, {New DataGridViewCellEventArgs(Grid.Columns(Column).Index, Row)})
+    End Sub
+
+    ''' <summary>Types a value into a grid cell and leaves the cell, as a user would.</summary>
+    Public Shared Sub EditCell(ByVal Grid As DataGridView, ByVal Column As String, ByVal Row As Integer, ByVal Value As Object)
+        Grid.CurrentCell = Grid.Rows(Row).Cells(Column)
+        If Grid.BeginEdit(False) Then
+            If TypeOf Grid.EditingControl Is TextBox Then Grid.EditingControl.Text = CStr(Value) Else Grid.CurrentCell.Value = Value
+            Grid.EndEdit()
+            Grid.BindingContext(Grid.DataSource).EndCurrentEdit()
+        End If
+    End Sub
+
+    ''' <summary>The index of the grid row whose cell in Column shows Value.</summary>
+    Public Shared Function RowOf(ByVal Grid As DataGridView, ByVal Column As String, ByVal Value As Object) As Integer
+        Return Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(Column).Value, Value)).Index
+    End Function
+
     Public Function Scalar(ByVal Sql As String) As Object
         Dim t As DataTable = Db.RunQuery(Sql)
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))

@@ -96,7 +96,7 @@ Public Class ZuweiReinTests
             Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG"))
 
             FillFields(p, "3")
-            Dim d = Dialogs.Answer("OK", Sub() p.cmdZuw.PerformClick())
+            Dim d = Dialogs.Answer(Sub() p.cmdZuw.PerformClick(), "OK")
             Assert.Equal({"Reinigungen wurden erfolgreich zugewiesen!"}, d.Texts)
             Assert.Equal(String.Empty, p.errPro.GetError(p.cmbReininterv))
             Assert.Equal(2L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG WHERE VERSION_ID=1 AND REINKAT_ID=2 AND RAUM_REIN_INT=3 AND RAUM_REIN_AUFSCHLAG=10"))
@@ -112,7 +112,7 @@ Public Class ZuweiReinTests
     Public Sub ZuweisungLoeschen_RemovesTheRoomsAssignment()
         Using h As New TestHost(SetupSql:=Data)
             h.SelectRooms("0001")
-            Dim d = Dialogs.Answer("OK", Sub() h.Form.Plugin.cmdZuwLoe.PerformClick())
+            Dim d = Dialogs.Answer(Sub() h.Form.Plugin.cmdZuwLoe.PerformClick(), "OK")
             Assert.Equal({"Reinigungen wurden erfolgreich gelöscht!"}, d.Texts)
             Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG"))
             Assert.Equal("Nein", h.Form.Plugin.lblReinZuw.Text)
@@ -126,7 +126,7 @@ Public Class ZuweiReinTests
             Dim p As ZuweiRein = h.Form.Plugin
             h.SelectRooms("0001", "0002")
             p.cmbReinkat.SelectedIndex = 1
-            Dim d = Dialogs.Answer("OK", Sub() p.cmdKatZuw.PerformClick())
+            Dim d = Dialogs.Answer(Sub() p.cmdKatZuw.PerformClick(), "OK")
             Assert.Equal({"Einige Element konnten nicht zugewiesen werden, da noch keine Grundzuweisung vorhanden ist."}, d.Texts)
             Dim row As DataRow = h.Db.RunQuery("SELECT * FROM T_RAUM_REINIGUNG").Rows.Cast(Of DataRow)().Single()
             Assert.Equal(2, row("REINKAT_ID"))
@@ -139,7 +139,7 @@ Public Class ZuweiReinTests
             p.cmdZuschlZuw.PerformClick()
             Assert.Equal(Global.GarlaRen.My.Resources.msgNumberErrPro, p.errPro.GetError(p.txtZR_Zuschlag))
             p.txtZR_Zuschlag.Text = "7"
-            d = Dialogs.Answer("OK", Sub() p.cmdZuschlZuw.PerformClick())
+            d = Dialogs.Answer(Sub() p.cmdZuschlZuw.PerformClick(), "OK")
             Assert.Equal({"Der Zuschlag wurde erfolgreich zugewiesen!"}, d.Texts)
             Assert.Equal(7.0, h.Scalar("SELECT RAUM_REIN_AUFSCHLAG FROM T_RAUM_REINIGUNG"))
             Assert.Equal(2, h.Scalar("SELECT REINKAT_ID FROM T_RAUM_REINIGUNG"))
@@ -173,6 +173,83 @@ Public Class ZuweiReinTests
             Assert.True(allowNew)
             Assert.Equal(3, h.Form.Plugin.cmbVersion.Items.Count)
             Assert.Equal(3L, h.Scalar("SELECT VERSION FROM FMVERSION WHERE NAME='Planung 2028'"))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub AutomZuweisung_VisibleAtGroupLevel100_OpensHostDialog()
+        Using h As New TestHost(UserName:="leser")
+            Assert.False(h.Form.Plugin.cmdAutomZuw.Visible)
+        End Using
+        Using h As New TestHost()
+            Assert.True(h.Form.Plugin.cmdAutomZuw.Visible)
+            Dim d = Dialogs.Handle(Sub(f)
+                                       f.Tag = f.Controls.Find("lblInfo", True).Single().Text
+                                       f.Close()
+                                   End Sub, Sub() h.Form.Plugin.cmdAutomZuw.PerformClick())
+            Assert.Equal({"Automatische Zuweisung"}, d.Texts)
+            Assert.Equal(2, h.Form.Plugin.cmbVersion.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Berichte_OpensTrackedReportWindowThatFollowsSelection()
+        Using h As New TestHost()
+            h.SelectRooms("0001")
+            h.Find(Of Button)("cmdReport").PerformClick()
+            Dim report As FReports = Application.OpenForms.OfType(Of FReports)().Single()
+            Assert.Equal("123456-789-001-0001", report.SelectedObjects)
+            Assert.Equal(1, report.SQLParameters("@rversid"))
+            Assert.Equal("123456", report.SQLParameters("@liegExcelId"))
+            Assert.Equal("123456-789-001-0001", report.SQLParameters("@selectedrkvids"))
+            Assert.True(report.SQLParameters.ContainsKey("@TempPfad"))
+
+            h.SelectRooms("0002")
+            Assert.Equal("123456-789-001-0002", report.SelectedObjects)
+            DirectCast(report.Controls.Find("cmdAnordnen", True).Single(), Button).PerformClick()
+            Assert.Equal(Screen.FromHandle(report.Handle).WorkingArea.Width, report.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Hilfe_AsksTheHostForTheHelpTopic()
+        Using h As New TestHost()
+            Dim address As String = Nothing
+            Dim handler As ISH.PlugInLib.PlugInManager.HelpRequestedEventHandler = Sub(c, a) address = a
+            AddHandler ISH.PlugInLib.PlugInManager.HelpRequested, handler
+            h.Find(Of Button)("cmdHelp").PerformClick()
+            RemoveHandler ISH.PlugInLib.PlugInManager.HelpRequested, handler
+            Assert.Equal("ms-its:hilfesystem.chm::/Reinigungsmanagement.chm::/Reinigungsmanagement.htm#ReinUeberschrift", address)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OtherPlan_PublishedDataAndVersionsFollow()
+        Using h As New TestHost(SetupSql:=Data)
+            Assert.Equal("Ja", h.Published(Room1, "REINZuweisung"))
+            h.Form.OpenPlan(IO.Path.Combine(TestHost.SampleDir, "123456-789_OG.xml"))
+            Assert.Null(h.Published(Room1, "REINZuweisung"))
+            Assert.Equal("Nein", h.Published("123456-789-002-0001", "REINZuweisung"))
+            Assert.Equal(2, h.Form.Plugin.cmbVersion.Items.Count)
+            h.SelectRooms("0001")
+            Assert.Equal("Nein", h.Form.Plugin.lblReinZuw.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReinDataProvider_PublishAll_PublishesEveryRoomOfTheFloorsBestandVersion()
+        Using h As New TestHost(SetupSql:=Data)
+            h.Form.Manager.Published.Clear()
+            h.Form.Manager.ElementsDataProviders("REINManData").PublishAll(ISH.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc)
+            Assert.Equal(3, h.Form.Manager.Published("GarlaRen.DRARALIODataCollector").Count)
+            Assert.Equal("Büro", h.Published(Room1, "REINKat"))
+            Assert.Equal("Nord", h.Published(Room1, "REINBer"))
+            Assert.Equal("2xWOECHENTLICH", h.Published(Room1, "REINInt"))
+            Assert.Equal("02.01.2026", h.Published(Room1, "REINChangedt"))
+            Assert.Equal("Anna Admin (1)", h.Published(Room1, "REINCreateUser"))
+            Assert.Equal("1", h.Published(Room1, "REINVersID"))
+            Assert.Equal("Bestand 2026", h.Published(Room1, "REINVersName"))
+            Assert.Equal("**ND**", h.Published("123456-789-001-0002", "REINKat"))
+            Assert.Null(h.Published("123456-789-001-0002", "REINVersID"))
         End Using
     End Sub
 End Class
