@@ -252,4 +252,26 @@ Public Class ZuweiReinTests
             Assert.Null(h.Published("123456-789-001-0002", "REINVersID"))
         End Using
     End Sub
+    <Fact>
+    Public Sub SingleFieldButtons_EachWritesItsOwnColumn()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            h.SelectRooms("0001")
+            p.cmbReinbereich.SelectedValue = 2
+            p.cmbReininterv.Text = "4"
+            p.cmbReinintervEinh.Text = "MONATLICH"
+            p.cmbNebenReininterv.Text = "5"
+            p.cmbNebenReinintervEinh.Text = "JAEHRLICH"
+            p.cmbNebenReindauer.Text = "30"
+            p.txtNebenReinBeschr.Text = "Fenster innen"
+            p.numVerstellungsgrad.Value = 40
+            For Each b As Button In {p.cmdBerZuw, p.cmdIntZuw, p.cmdNIntZuw, p.cmdNDauerZuw, p.cmdNIntBeschrZuw, p.cmdVerstellungZuw}
+                Dialogs.Answer(Sub() b.PerformClick(), "OK")
+            Next
+            Dim row As DataRow = h.Db.RunQuery("SELECT * FROM T_RAUM_REINIGUNG").Rows(0)
+            Assert.Equal({"2", "4", "MONATLICH", "5", "JAEHRLICH", "30", "MINUTEN", "Fenster innen", "40", "1", "5"},
+                         {"REINBER_ID", "RAUM_REIN_INT", "RAUM_REIN_INT_EINHEIT", "RAUM_REIN_INTN", "RAUM_REIN_INTN_EINHEIT", "RAUM_REIN_INTN_DAUER",
+                          "RAUM_REIN_INTN_DAUEREINHEIT", "RAUM_REIN_INTN_BESCHREIBUNG", "RAUM_REIN_VERSTELLUNGSGRAD", "REINKAT_ID", "RAUM_REIN_AUFSCHLAG"}.Select(Function(c) row(c).ToString()))
+        End Using
+    End Sub
 End Class
