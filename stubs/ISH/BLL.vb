@@ -66,7 +66,7 @@ Namespace ISH.BLL
 
     Public Class ISHHelpProvider
         Inherits HelpProvider
-        ''' <summary>The help file of the plug-in's assembly.</summary>
+        ''' <summary>The host's help file, whose topics the designer files name.</summary>
         Public Sub InitializeHelpNamespaceFromType(ByVal T As Type)
             HelpNamespace = "hilfesystem.chm"
         End Sub

@@ -110,16 +110,12 @@ Namespace ISH.XMLStructure.XMLDocument
 
         Public Sub New(ByVal Path As String)
             XMLPath = Path
-            For Each el As Xml.XmlElement In LoadElements(Path)
+            Dim doc As New Xml.XmlDocument()
+            doc.Load(Path)
+            For Each el As Xml.XmlElement In doc.SelectNodes("/Plan/Element")
                 GraphDoc.Elements.Add(New ISH2DEngine.ISHGraphObjects.ISHGBase(el.GetAttribute("RKVId"), CInt(el.GetAttribute("GewerkID")), el.GetAttribute("Layer")))
             Next
         End Sub
-
-        Private Shared Function LoadElements(ByVal Path As String) As Xml.XmlNodeList
-            Dim doc As New Xml.XmlDocument()
-            doc.Load(Path)
-            Return doc.SelectNodes("/Plan/Element")
-        End Function
     End Class
 
     Public Class GraphDoc

@@ -42,6 +42,16 @@ Public Class Dialogs
         Return result
     End Function
 
+    ''' <summary>Runs Action and returns the text of the control ControlName of the dialog it opens, then closes it.</summary>
+    Public Shared Function ShownText(ByVal ControlName As String, ByVal Action As Action) As String
+        Dim text As String = Nothing
+        Handle(Sub(f)
+                   text = f.Controls.Find(ControlName, True).Single().Text
+                   f.Close()
+               End Sub, Action)
+        Return text
+    End Function
+
     ''' <summary>A message box's message (Mono keeps it in a field of its form), else the form's title.</summary>
     Private Shared Function TextOf(ByVal f As Form) As String
         Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -65,12 +65,7 @@ Public Class MasterDataTests
             f.cmdCancel.PerformClick()
             Assert.Equal("Glanz", f.dgFirmen.Rows(glanz).Cells("colFFirma").Value)
 
-            Dim doc As String = Nothing
-            Dialogs.Handle(Sub(x)
-                               doc = x.Controls.Find("lblDoc", True).Single().Text
-                               x.Close()
-                           End Sub, Sub() TestHost.ClickCell(f.dgFirmen, "colDoc", glanz))
-            Assert.StartsWith("Dokumente zu 123456--1 (100/102)", doc)
+            Assert.StartsWith("Dokumente zu 123456--1 (100/102)", Dialogs.ShownText("lblDoc", Sub() TestHost.ClickCell(f.dgFirmen, "colDoc", glanz)))
 
             Dialogs.Answer(Sub() TestHost.ClickCell(f.dgFirmen, "colFdelete", glanz), "Yes")
             d = Dialogs.Answer(Sub() f.cmdClose.PerformClick(), "Cancel")
@@ -180,12 +175,7 @@ Public Class MasterDataTests
             Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REINKAT WHERE REINKAT_BEZ='Flur'"))
             Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_REINKAT WHERE REINKAT_BEZ='Büro'"))
 
-            Dim doc As String = Nothing
-            Dialogs.Handle(Sub(x)
-                               doc = x.Controls.Find("lblDoc", True).Single().Text
-                               x.Close()
-                           End Sub, Sub() TestHost.ClickCell(k.dgKat, "colDoc", 0))
-            Assert.StartsWith("Dokumente zu 123456--1 (100/101)", doc)
+            Assert.StartsWith("Dokumente zu 123456--1 (100/101)", Dialogs.ShownText("lblDoc", Sub() TestHost.ClickCell(k.dgKat, "colDoc", 0)))
 
             TestHost.EditCell(k.dgKat, "colReinKat", 0, "Büro neu")
             d = Dialogs.Answer(Sub() k.cmdClose.PerformClick(), "No")
@@ -225,12 +215,7 @@ Public Class MasterDataTests
             r.cmdSave.PerformClick()
             Assert.Equal("P002", h.Scalar("SELECT PERS_ID FROM T_REINBER_ZUSATZ WHERE REINBER_ID=1 AND FIRMA_ID=2"))
 
-            Dim doc As String = Nothing
-            Dialogs.Handle(Sub(x)
-                               doc = x.Controls.Find("lblDoc", True).Single().Text
-                               x.Close()
-                           End Sub, Sub() TestHost.ClickCell(r.dgReinBer, "colDoc", nord))
-            Assert.StartsWith("Dokumente zu 123456-789--1 (100/102)", doc)
+            Assert.StartsWith("Dokumente zu 123456-789--1 (100/102)", Dialogs.ShownText("lblDoc", Sub() TestHost.ClickCell(r.dgReinBer, "colDoc", nord)))
 
             Dialogs.Answer(Sub() TestHost.ClickCell(r.dgReinBer, "colDelete", nord), "Yes")
             r.cmdSave.PerformClick()

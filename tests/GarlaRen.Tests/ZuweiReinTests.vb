@@ -182,11 +182,7 @@ Public Class ZuweiReinTests
         End Using
         Using h As New TestHost()
             Assert.True(h.Form.Plugin.cmdAutomZuw.Visible)
-            Dim d = Dialogs.Handle(Sub(f)
-                                       f.Tag = f.Controls.Find("lblInfo", True).Single().Text
-                                       f.Close()
-                                   End Sub, Sub() h.Form.Plugin.cmdAutomZuw.PerformClick())
-            Assert.Equal({"Automatische Zuweisung"}, d.Texts)
+            Assert.Equal("Liegenschaft: 123456" & vbCrLf & "Objekt: " & vbCrLf & "Geschoss: 123456-789-001", Dialogs.ShownText("lblInfo", Sub() h.Form.Plugin.cmdAutomZuw.PerformClick()))
             Assert.Equal(2, h.Form.Plugin.cmbVersion.Items.Count)
         End Using
     End Sub
