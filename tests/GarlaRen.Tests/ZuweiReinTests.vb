@@ -248,6 +248,7 @@ Public Class ZuweiReinTests
             Assert.Null(h.Published("123456-789-001-0002", "REINVersID"))
         End Using
     End Sub
+
     <Fact>
     Public Sub SingleFieldButtons_EachWritesItsOwnColumn()
         Using h As New TestHost(SetupSql:=Data)
