@@ -1027,12 +1027,12 @@ Public Class ZuweiRein
             m_ucVer_Firmen = Nothing
             m_VerwaltActive = False
 
+            ' The categories are reloaded because the category screen may have changed them.
+            FillReinKat()
             ' Anzeigen der Elemente wieder reaktivieren
             If Not XMLDocument.XMLDoc.CurrentXMLDoc Is Nothing Then
                 SelectedGraphElementsChanged(XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects)
             End If
-            ' The categories are reloaded because the category screen may have changed them.
-            FillReinKat()
         Catch ex As Exception
             ' keine Fehlerbehandlung
         End Try

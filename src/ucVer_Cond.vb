@@ -190,13 +190,13 @@ Public Class ucVer_Cond
 
             Dim sUpdQuery As String = "UPDATE T_REIN_FIRMA_COND Set Name=@name, Beschreibung=@besch, changedate=@changedt, changeuid=@uid WHERE FIRMA_ID=@fid AND ID=@cid"
             Dim sDelQuery As String = "DELETE FROM T_REIN_FIRMA_COND WHERE FIRMA_ID=@fid AND ID=@id"
-            Dim sDelCondKat As String = "DELETE FROM T_REIN_FIRMA_COND_KAT WHERE FIRMA_ID=@fid AND ID=@id"
-            Dim sDelCondZus As String = "DELETE FROM T_REINBER_ZUSATZ WHERE FIRMA_ID=@fid AND ID=@id"
+            Dim sDelCondKat As String = "DELETE FROM T_REIN_FIRMA_COND_KAT WHERE FIRMA_ID=@fid AND COND_ID=@id"
+            Dim sDelCondZus As String = "DELETE FROM T_REINBER_ZUSATZ WHERE FIRMA_ID=@fid AND COND_ID=@id"
 
             Dim cmd As IDbCommand = m_datasource.Connection.CreateCommand
 
-            ' Each deleted row runs three DELETE statements, with the firm and row ID written into
-            ' the command text.
+            ' Each deleted row runs three DELETE statements, with the firm and the condition's ID
+            ' written into the command text; its price and area rows are matched by COND_ID.
             For Each dr As DataRow In m_dtConds.Rows
                 Select Case dr.RowState
                     Case DataRowState.Deleted

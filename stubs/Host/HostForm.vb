@@ -37,17 +37,20 @@ Public Class HostForm
         OpenPlan(IO.Path.GetFullPath(PlanPath))
     End Sub
 
-    ''' <summary>Opens a plan: lists its rooms, tells the plug-in and lets each provider publish it.</summary>
+    ''' <summary>Opens a plan: lists its rooms, lets each provider publish it, then tells the plug-in of the plan and its (empty) selection.</summary>
     Public Sub OpenPlan(ByVal Path As String)
         Dim doc As New XMLDoc(Path)
         XMLDoc.CurrentXMLDoc = doc
         Text = "Host – " & IO.Path.GetFileName(Path)
         lstRooms.Items.Clear()
         lstRooms.Items.AddRange(doc.GraphDoc.Elements.ToArray())
-        If Plugin.Created Then Plugin.XMLDocChanged(doc)
         For Each provider As IElementsDataProvider In Manager.ElementsDataProviders.Values.ToList()
             If provider.SupportsPublishAll Then provider.PublishAll(doc)
         Next
+        If Plugin.Created Then
+            Plugin.XMLDocChanged(doc)
+            Plugin.SelectedGraphElementsChanged(doc.GraphDoc.SelectedObjects)
+        End If
         cmbPlan.SelectedItem = Path
     End Sub
 

@@ -132,7 +132,7 @@ Namespace ISH.BLL.Common
         End Function
 
         Private Shared Function SQLIn(ByVal Ids() As String) As String
-            Return If(Ids Is Nothing, Nothing, String.Join("','", Ids.Select(Function(i) i.Replace("'", "''"))))
+            Return If(Ids Is Nothing, String.Empty, String.Join("','", Ids.Select(Function(i) i.Replace("'", "''"))))
         End Function
 
         Public Shared Function GetFloorIds_FromROOMs_Arr() As String()

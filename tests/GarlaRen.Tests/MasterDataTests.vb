@@ -47,7 +47,8 @@ Public Class MasterDataTests
 
     <Fact>
     Public Sub Firmen_AddEditCancelDeleteDocumentsClose()
-        Using h As New TestHost(SetupSql:=Firms)
+        Using h As New TestHost(SetupSql:=Firms & "UPDATE T_RAUM_REINIGUNG SET REINKAT_ID=2;")
+            h.SelectRooms("0001")
             Dim f As ucVer_Firmen = OpenFirmen(h)
             Assert.Equal("admin", f.dgFirmen.Rows(0).Cells("colChangeUIDView").Value)
             f.txtName.Text = "Sauber KG"
@@ -79,6 +80,7 @@ Public Class MasterDataTests
 
             f.cmdClose.PerformClick()
             Assert.True(f.IsDisposed)
+            Assert.Equal("Flur", h.Form.Plugin.cmbReinkat.Text)
         End Using
     End Sub
 
@@ -133,9 +135,11 @@ Public Class MasterDataTests
             Assert.Equal("Es wurden Kategorien (1) hinzugefügt", d.Texts(1))
             Assert.Equal(3L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND_KAT WHERE COND_ID=2"))
 
-            Dialogs.Answer(Sub() TestHost.ClickCell(c.dgCond, "colDelete", TestHost.RowOf(c.dgCond, "colName", "Standard")), "Yes")
+            Dialogs.Answer(Sub() TestHost.ClickCell(c.dgCond, "colDelete", TestHost.RowOf(c.dgCond, "colName", "Premium Plus")), "Yes")
             c.cmdSave.PerformClick()
-            Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND WHERE ID=1"))
+            Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND WHERE ID=2"))
+            Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND_KAT WHERE COND_ID=2"))
+            Assert.Equal(2L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND_KAT WHERE COND_ID=1"))
 
             c.cmdClose.PerformClick()
             Assert.True(c.IsDisposed)

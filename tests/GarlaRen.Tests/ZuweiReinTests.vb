@@ -219,15 +219,20 @@ Public Class ZuweiReinTests
     End Sub
 
     <Fact>
-    Public Sub OtherPlan_PublishedDataAndVersionsFollow()
-        Using h As New TestHost(SetupSql:=Data)
+    Public Sub OtherPlan_PublishedDataVersionsAndSelectionFollow()
+        Using h As New TestHost(SetupSql:=Data & "INSERT INTO T_RAUM_REINIGUNG (VERSION_ID, RKV_ID, GEWERK_ID, REINKAT_ID, REINBER_ID, CREATEDATE, CREATEUID, CHANGEDATE, CHANGEUID) VALUES (2, '123456-789-002-0001', 49, 2, 1, '2026-01-02', 1, '2026-01-02', 1);")
             Assert.Equal("Ja", h.Published(Room1, "REINZuweisung"))
+            h.SelectRooms("0001")
+            h.Form.Plugin.cmbVersion.SelectedValue = 2
             h.Form.OpenPlan(IO.Path.Combine(TestHost.SampleDir, "123456-789_OG.xml"))
-            Assert.Null(h.Published(Room1, "REINZuweisung"))
-            Assert.Equal("Nein", h.Published("123456-789-002-0001", "REINZuweisung"))
+            Assert.False(h.Form.Plugin.panFL.Visible)
+            Assert.Equal("Ja", h.Published("123456-789-002-0001", "REINZuweisung"))
+            Assert.Equal("2", h.Published("123456-789-002-0001", "REINVersID"))
+            Assert.Equal("Nein", h.Published("123456-789-002-0002", "REINZuweisung"))
             Assert.Equal(2, h.Form.Plugin.cmbVersion.Items.Count)
             h.SelectRooms("0001")
-            Assert.Equal("Nein", h.Form.Plugin.lblReinZuw.Text)
+            Assert.Equal("Ja", h.Form.Plugin.lblReinZuw.Text)
+            Assert.Equal("Flur", h.Form.Plugin.cmbReinkat.Text)
         End Using
     End Sub
 
