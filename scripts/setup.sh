@@ -7,13 +7,19 @@ need=()
 command -v mono >/dev/null || need+=(mono-complete)
 command -v xvfb-run >/dev/null || need+=(xvfb)
 command -v xauth >/dev/null || need+=(xauth)
-command -v pg_ctlcluster >/dev/null || need+=(postgresql)
+compgen -G '/usr/lib/postgresql/*/bin/postgres' >/dev/null || need+=(postgresql)
 if [ ${#need[@]} -gt 0 ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
 fi
-version=$(ls /etc/postgresql | sort -n | tail -n 1)
-pg_ctlcluster "$version" main status >/dev/null 2>&1 || pg_ctlcluster "$version" main start
+version=$(ls /usr/lib/postgresql | sort -n | tail -n 1)
+[ -d "/etc/postgresql/$version/main" ] || pg_createcluster "$version" main >/dev/null
+# When nothing answers, a pid or socket file that a copied machine kept is stale: it goes before the start.
+if ! pg_isready -q; then
+  rm -f "/var/lib/postgresql/$version/main/postmaster.pid" /var/run/postgresql/.s.PGSQL.5432*
+  pg_ctlcluster --skip-systemctl-redirect "$version" main start
+fi
+for _ in $(seq 30); do pg_isready -q && break; sleep 1; done
 sql() { su postgres -c "psql -qtAX -v ON_ERROR_STOP=1 $*"; }
 [ "$(sql "-c \"SELECT 1 FROM pg_roles WHERE rolname='garlaren'\"")" = 1 ] ||
   sql "-c \"CREATE ROLE garlaren LOGIN PASSWORD 'garlaren'\""
