@@ -19,7 +19,6 @@ if ! pg_isready -q; then
   rm -f "/var/lib/postgresql/$version/main/postmaster.pid" /var/run/postgresql/.s.PGSQL.5432*
   pg_ctlcluster --skip-systemctl-redirect "$version" main start
 fi
-for _ in $(seq 30); do pg_isready -q && break; sleep 1; done
 sql() { su postgres -c "psql -qtAX -v ON_ERROR_STOP=1 $*"; }
 [ "$(sql "-c \"SELECT 1 FROM pg_roles WHERE rolname='garlaren'\"")" = 1 ] ||
   sql "-c \"CREATE ROLE garlaren LOGIN PASSWORD 'garlaren'\""
