@@ -106,6 +106,7 @@ Partial Class ZuweiGrundRein
         Me.dgGRein.AllowUserToAddRows = False
         Me.dgGRein.AllowUserToDeleteRows = False
         DataGridViewCellStyle6.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgGRein.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle6
         Me.dgGRein.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -117,6 +118,7 @@ Partial Class ZuweiGrundRein
         DataGridViewCellStyle4.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgGRein.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.dgGRein.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgGRein.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colDatum, Me.colBeschr, Me.colTuersnr, Me.colRBNR, Me.colRKVID, Me.colFID, Me.colAutoid, Me.colDelete, Me.colFill})
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -126,6 +128,7 @@ Partial Class ZuweiGrundRein
         DataGridViewCellStyle5.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgGRein.DefaultCellStyle = DataGridViewCellStyle5
         Me.dgGRein.EnableHeadersVisualStyles = False
         Me.dgGRein.Location = New System.Drawing.Point(11, 89)
         Me.dgGRein.Name = "dgGRein"

@@ -62,6 +62,9 @@ Public Class ZuweiGrundRein
             m_dsLrooe.CloseConnection()
         Catch ex As Exception
             m_dsLrooe.CloseConnection()
+            ' The grid shows the table that is left, none when the query failed.
+            dgGRein.DataSource = m_dtRein
+            MsgBox("Fehler beim Laden der Grundreinigungen!" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Fehler...")
         End Try
     End Sub
 
@@ -80,7 +83,10 @@ Public Class ZuweiGrundRein
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Dim row As DataGridViewRow = dgGRein.Rows(e.RowIndex)
                 If dgGRein.Columns(e.ColumnIndex).Name = "colDelete" Then
-                    If MsgBox("Wollen Sie die Grundreinigung wirklich löschen? ", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    ' Deleting reloads the table, so it waits until pending edits are saved or discarded.
+                    If m_dtReinChanged Then
+                        MsgBox("Bitte speichern oder verwerfen Sie zuerst Ihre Änderungen!", MsgBoxStyle.Exclamation, "Löschen...")
+                    ElseIf MsgBox("Wollen Sie die Grundreinigung wirklich löschen? ", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
                         Dim strSQL As String = "delete from T_RAUM_GRUNDREINIGUNG where id=@id"
                         m_dsLrooe.OpenConnection()
@@ -177,7 +183,7 @@ Public Class ZuweiGrundRein
     End Sub
 
     Private Sub txtRein_TextChanged(sender As Object, e As EventArgs) Handles txtRein.TextChanged
-        cmdAddRein.Enabled = txtRein.Text.Length > 0
+        cmdAddRein.Enabled = txtRein.Text.Length > 0 AndAlso Not m_dtReinChanged
     End Sub
 
     Public Event Closing(sender As Object, e As EventArgs)

@@ -323,7 +323,8 @@ Public Class ZuweiRein
                     Dim RKVId As String = DirectCast(Elements(0), ISHGBase).RKVId
                     ' Only the first element's ID is checked against these patterns. If it does
                     ' not match, the whole block is skipped and the panel keeps the values it
-                    ' showed before.
+                    ' showed before, but no room is left selected for the buttons to act on.
+                    m_SelectedElements.Clear()
                     If RKVId Like "??????-???*" OrElse RKVId Like "P?????-???*" Then
 
                         ' Both patterns require at least 10 characters, so this Substring cannot
@@ -337,7 +338,6 @@ Public Class ZuweiRein
 
 
                         ' Array mit selektierten Raum-RKVIDs füllen
-                        m_SelectedElements.Clear()
                         For Each Gbase As ISHGBase In Elements
                             ' Elements without an RKVId are dropped, so m_SelectedElements can be
                             ' shorter than Elements. Every write loop works only on this filtered
@@ -401,8 +401,8 @@ Public Class ZuweiRein
                                         Me.numVerstellungsgrad.Value = CDec(RowReinigung("RAUM_REIN_VERSTELLUNGSGRAD"))
                                     End If
                                     ' The list is keyed by RKV_ID. A second row with the same
-                                    ' RKV_ID throws here, and the Catch below only closes the
-                                    ' connection and clears the warnings.
+                                    ' RKV_ID throws here, and the Catch below blanks the fields
+                                    ' and labels and reports the error.
                                     m_ReinZuwList.Add(RowReinigung("RKV_ID"), New BLL.Reinigung.ReinigungRow(RowReinigung))
 
                                 Next
@@ -447,6 +447,11 @@ Public Class ZuweiRein
                 Catch ex As Exception
                     m_datasource.CloseConnection()
                     ClearWarnings()
+                    ClearFields()
+                    lblReinZuw.Text = ""
+                    lblReinDat.Text = ""
+                    lblReinUser.Text = ""
+                    MsgBox("Fehler beim Lesen der Zuweisung!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Zuweisung...")
                 End Try
             Else
                 ClearWarnings()
@@ -487,6 +492,7 @@ Public Class ZuweiRein
             
         Catch ex As Exception
             m_datasource.CloseConnection()
+            MsgBox("Fehler beim Laden der Reinigungskategorien!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Reinigungskategorien...")
         End Try
 
     End Sub
@@ -600,6 +606,8 @@ Public Class ZuweiRein
             m_EnableEvents = True
 
         Catch ex As Exception
+            m_EnableEvents = True
+            MsgBox("Fehler beim Laden der Versionen!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Versionen...")
         End Try
 
     End Sub
@@ -898,6 +906,7 @@ Public Class ZuweiRein
             ' After the dialog, the combo is refilled and the selection re-run, because the chosen
             ' version may have been deleted or changed.
             fVers.ShowDialog(Me)
+            fVers.Dispose()
             FillVersCombo()
 
             If Not XMLDocument.XMLDoc.CurrentXMLDoc Is Nothing AndAlso Not XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc Is Nothing Then
@@ -1078,14 +1087,16 @@ Public Class ZuweiRein
 
     ''' <summary>
     ''' Rights are read before the version combo is filled, because FillVersCombo reads
-    ''' m_SecPolicyPlan.
+    ''' m_SecPolicyPlan. Without a data source there are no versions to fill and no provider.
     ''' </summary>
     Public Overrides Sub XMLDocChanged(ByVal CurrXMLDoc As XMLStructure.XMLDocument.XMLDoc)
         CheckRights()
 
-        FillVersCombo()
+        If Not m_datasource Is Nothing Then
+            FillVersCombo()
 
-        m_DataProvider.PublishAllInternal(VersionID, AllowRead, True, "")
+            m_DataProvider.PublishAllInternal(VersionID, AllowRead, True, "")
+        End If
 
         UpdateReportWindows()
         ' The cached property ID is reset so GetCurrentLiegId reads it again from the new
@@ -1108,7 +1119,7 @@ Public Class ZuweiRein
             Report.SQLParameters.Add("@rversid", VersionID)
             Report.SQLParameters.Add("@TempPfad", PlugInLib.PlugInManager.AppDataPath)
             ' The first floor entry must have at least 6 characters. A shorter one throws, and the
-            ' empty Catch means no report opens.
+            ' Catch reports that no report opens.
             Report.SQLParameters.Add("@liegExcelId", selectedRooms(0).ToString.Substring(0, 6))
 
             AddHandler Report.FormClosing, AddressOf Me.ReportFormClosing
@@ -1125,7 +1136,7 @@ Public Class ZuweiRein
             Report.Show()
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Öffnen des Berichts!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Berichte...")
         End Try
 
     End Sub
@@ -1514,6 +1525,7 @@ Public Class ZuweiRein
             Dim f As Form = New BLL.FAutomZuweisung(m_datasource, LiegIDs(0), "", False, FloorIDs(0).Substring(0, 14))
             f.StartPosition = FormStartPosition.CenterParent
             f.ShowDialog()
+            f.Dispose()
             FillVersCombo()
 
         Catch ex As Exception

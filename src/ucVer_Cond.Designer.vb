@@ -155,6 +155,7 @@ Partial Class ucVer_Cond
         Me.dgCond.AllowUserToDeleteRows = False
         Me.dgCond.AllowUserToResizeRows = False
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgCond.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.dgCond.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -166,6 +167,7 @@ Partial Class ucVer_Cond
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgCond.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.dgCond.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgCond.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colDelete, Me.colName, Me.colBeschr, Me.colCreateDT, Me.colChangeDT, Me.colChangeUID, Me.colUNAME, Me.colKatNachziehen, Me.colID, Me.colFill})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -175,6 +177,7 @@ Partial Class ucVer_Cond
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgCond.DefaultCellStyle = DataGridViewCellStyle3
         Me.dgCond.EnableHeadersVisualStyles = False
         Me.hlp.SetHelpKeyword(Me.dgCond, "ms-its:hilfesystem.chm::/Reinigungsmanagement.chm::/Reinigungsmanagement.htm#Rein" & _
                 "Firmen")
@@ -244,6 +247,7 @@ Partial Class ucVer_Cond
         Me.dgCondKat.AllowUserToDeleteRows = False
         Me.dgCondKat.AllowUserToResizeRows = False
         DataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgCondKat.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle4
         Me.dgCondKat.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -255,6 +259,7 @@ Partial Class ucVer_Cond
         DataGridViewCellStyle5.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgCondKat.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle5
         Me.dgCondKat.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgCondKat.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colCKAt, Me.colPM2, Me.colCChangeDate, Me.colCChangeUID, Me.colUNAMECond, Me.colCondID, Me.colFID, Me.colCID, Me.DataGridViewTextBoxColumn7})
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -264,6 +269,7 @@ Partial Class ucVer_Cond
         DataGridViewCellStyle6.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgCondKat.DefaultCellStyle = DataGridViewCellStyle6
         Me.dgCondKat.EnableHeadersVisualStyles = False
         Me.hlp.SetHelpKeyword(Me.dgCondKat, "ms-its:hilfesystem.chm::/Reinigungsmanagement.chm::/Reinigungsmanagement.htm#Rein" & _
                 "Firmen")

@@ -142,7 +142,7 @@ Public Class ucVer_Cond
                         DirectCast(dgCond.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Delete()
                     End If
                 Catch ex As Exception
-
+                    MsgBox("Fehler beim Löschen der Kondition!" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Fehler...")
                 End Try
             ElseIf c = colKatNachziehen.Name Then
                 ' Inserts a price row of 0 for every category not yet linked to this firm and
@@ -362,7 +362,7 @@ Public Class ucVer_Cond
 
     ''' <summary>
     ''' Writes one T_REIN_FIRMA_COND_KAT row per category for m_FirmaId and m_CondKatId, all with
-    ''' the price in txtPM2.
+    ''' the price in txtPM2. A failure is passed on to the caller, which reports it.
     ''' </summary>
     Private Sub CreateCondKat(ByVal tCmd As IDbCommand)
         Dim dtKat As DataTable = Nothing
@@ -392,6 +392,7 @@ Public Class ucVer_Cond
         Catch ex As Exception
             If Not dtKat Is Nothing Then dtKat.Dispose()
             If Not m_datasource Is Nothing Then m_datasource.CloseConnection()
+            Throw
         End Try
     End Sub
 

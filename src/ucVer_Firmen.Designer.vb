@@ -285,6 +285,7 @@
         Me.dgFirmen.AllowUserToDeleteRows = False
         Me.dgFirmen.AllowUserToResizeRows = False
         DataGridViewCellStyle3.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgFirmen.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle3
         Me.dgFirmen.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -296,6 +297,7 @@
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgFirmen.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.dgFirmen.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgFirmen.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colFdelete, Me.colFFirma, Me.colFBeschr, Me.colFExtern, Me.colCreateDT, Me.colChangeDT, Me.colChangeUID, Me.colChangeUIDView, Me.colDoc, Me.colFID, Me.colFill})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -305,6 +307,7 @@
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgFirmen.DefaultCellStyle = DataGridViewCellStyle2
         Me.dgFirmen.EnableHeadersVisualStyles = False
         Me.hlp.SetHelpKeyword(Me.dgFirmen, "ms-its:hilfesystem.chm::/Reinigungsmanagement.chm::/Reinigungsmanagement.htm#Rei" & _
                 "nFirmen")

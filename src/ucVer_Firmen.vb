@@ -62,8 +62,10 @@ Public Class ucVer_Firmen
             dtFirmaChanged = False
             m_datasource.CloseConnection()
         Catch ex As Exception
-            ' On failure the grid keeps its previous data source, and no message is shown.
+            ' On failure the grid shows the table that is left, none when the query failed.
             m_datasource.CloseConnection()
+            dgFirmen.DataSource = m_dtFirmen
+            MsgBox("Fehler beim Laden der Firmen!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Fehler...")
         End Try
     End Sub
 
@@ -98,7 +100,7 @@ Public Class ucVer_Firmen
                         End If
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Löschen der Firma!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Fehler...")
                     End Try
 
                     '********************* DOKUMENTE *******************
@@ -217,6 +219,7 @@ Public Class ucVer_Firmen
             ' The creator becomes the owner that the edit and delete checks compare against.
             thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", LROOESecurityProvider.CurrentUser.ID))
             thedbcmd.ExecuteNonQuery()
+            thedbcmd.Dispose()
             m_datasource.CloseConnection()
             MsgBox("Firma erfolgreich angelegt!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Firma anlegen...")
             FillFirmList()
@@ -230,14 +233,14 @@ Public Class ucVer_Firmen
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         If m_dtFirmaChanged Then
             Dim res As MsgBoxResult = MsgBox("Achtung, die Daten einer oder mehrerer Firmen wurden verändert! Wollen Sie jetzt schliessen ohne diese Änderungen zu speichern?", MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "Anderungen speichern...")
-            ' Yes saves and then closes, No closes without saving, and Cancel keeps the panel
-            ' open.
+            ' Yes closes without saving, No saves and closes once the save succeeded, and Cancel
+            ' keeps the panel open.
             Select Case res
                 Case MsgBoxResult.Cancel
-                Case MsgBoxResult.Yes
-                    cmdSave_Click(Me, New EventArgs)
-                    RaiseEvent Closing(Me, New EventArgs)
                 Case MsgBoxResult.No
+                    cmdSave_Click(Me, New EventArgs)
+                    If Not m_dtFirmaChanged Then RaiseEvent Closing(Me, New EventArgs)
+                Case MsgBoxResult.Yes
                     RaiseEvent Closing(Me, New EventArgs)
             End Select
         Else

@@ -83,6 +83,7 @@ Partial Class ucVer_Kat
         Me.dgKat.AllowUserToDeleteRows = False
         Me.dgKat.AllowUserToResizeRows = False
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgKat.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.dgKat.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -94,6 +95,7 @@ Partial Class ucVer_Kat
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgKat.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.dgKat.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgKat.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colReinKat, Me.colReinKatDef, Me.colM2ProStunde, Me.colDoc, Me.colID, Me.colTaetigkeiten})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -103,6 +105,7 @@ Partial Class ucVer_Kat
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgKat.DefaultCellStyle = DataGridViewCellStyle3
         Me.dgKat.EnableHeadersVisualStyles = False
         Me.dgKat.Location = New System.Drawing.Point(15, 48)
         Me.dgKat.Name = "dgKat"

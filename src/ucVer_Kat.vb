@@ -68,6 +68,10 @@ Public Class ucVer_Kat
 
         Catch ex As Exception
             Me.m_datasource.CloseConnection()
+            ' The grid shows the table that is left, none when the query failed, and nothing is pending.
+            dgKat.DataSource = Me.m_dtReinKat
+            Me.dtReinKatChanged = False
+            MsgBox("Fehler beim Laden der Reinigungskategorien!" + ControlChars.CrLf + ex.Message, MsgBoxStyle.Critical, "Fehler...")
         End Try
     End Sub
 
@@ -120,12 +124,12 @@ Public Class ucVer_Kat
             ' Cancel, or any result not listed, keeps the control open.
             Select Case res
                 Case MsgBoxResult.Cancel
-                Case MsgBoxResult.Yes
-                    ' Closing is raised after the save attempt whatever its outcome, because
-                    ' cmdSave_Click handles its own errors.
-                    Me.cmdSave_Click(Me, New EventArgs)
-                    RaiseEvent Closing(Me, New EventArgs)
                 Case MsgBoxResult.No
+                    ' Closing is raised only when the save succeeded; cmdSave_Click reports its own
+                    ' errors and then leaves the changes pending.
+                    Me.cmdSave_Click(Me, New EventArgs)
+                    If Not Me.m_dtReinKatChanged Then RaiseEvent Closing(Me, New EventArgs)
+                Case MsgBoxResult.Yes
                     RaiseEvent Closing(Me, New EventArgs)
             End Select
         Else
@@ -180,6 +184,7 @@ Public Class ucVer_Kat
             FillReinKatList()
             MsgBox("Reinigungskategorie erfolgreich angelegt.", MsgBoxStyle.Information, "Kategorie anlegen...")
         End If
+        fNew.Dispose()
 
     End Sub
 

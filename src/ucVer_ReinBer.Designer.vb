@@ -177,6 +177,7 @@ Partial Class ucVer_ReinBer
         Me.dgReinBer.AllowUserToDeleteRows = False
         Me.dgReinBer.AllowUserToResizeRows = False
         DataGridViewCellStyle6.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgReinBer.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle6
         Me.dgReinBer.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -188,6 +189,7 @@ Partial Class ucVer_ReinBer
         DataGridViewCellStyle7.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle7.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgReinBer.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         Me.dgReinBer.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgReinBer.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colDelete, Me.colReinBerID, Me.colReinBer, Me.colFirma, Me.colCond, Me.colPerson, Me.colPersonPNR, Me.colPersonZuw, Me.colDoc, Me.colFill})
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -197,6 +199,7 @@ Partial Class ucVer_ReinBer
         DataGridViewCellStyle8.SelectionBackColor = System.Drawing.Color.Khaki
         DataGridViewCellStyle8.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle8.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgReinBer.DefaultCellStyle = DataGridViewCellStyle8
         Me.dgReinBer.EnableHeadersVisualStyles = False
         Me.hlp.SetHelpKeyword(Me.dgReinBer, "reinbereiche")
         Me.hlp.SetHelpNavigator(Me.dgReinBer, System.Windows.Forms.HelpNavigator.Topic)

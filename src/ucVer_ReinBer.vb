@@ -242,6 +242,10 @@ Public Class ucVer_ReinBer
             m_datasource.CloseConnection()
         Catch ex As Exception
             m_datasource.CloseConnection()
+            ' The previous key's areas must not stay editable under the new key.
+            dgReinBer.DataSource = Nothing
+            dtReinBerChanged = False
+            MsgBox("Fehler beim Laden der Reinigungsbereiche!" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Fehler...")
         End Try
     End Sub
 
@@ -553,7 +557,7 @@ Public Class ucVer_ReinBer
             ElseIf dgReinBer.Columns(e.ColumnIndex).Name = colDoc.Name Then
                 Dim strObjId As String = m_LiegId & "-" & m_ObjID
 
-                If strObjId <> String.Empty Then
+                If m_LiegId <> String.Empty Then
 
                     ' Document access is checked at the property level, not for the object.
                     Dim secpolOE As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Reinigungsmanagement", m_LiegId)
@@ -582,8 +586,8 @@ Public Class ucVer_ReinBer
                 If frmPersonSelector.ShowSelector(Nothing) = Windows.Forms.DialogResult.OK Then
                     ' The selected person numbers go into the hidden PERS_ID column and the names
                     ' into the visible person column.
-                    m_dtReinBer.Rows(e.RowIndex).Item("Pers_ID") = frmPersonSelector.PNRs
-                    m_dtReinBer.Rows(e.RowIndex).Item("PersonZuw") = frmPersonSelector.Names
+                    CType(dgReinBer.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item("Pers_ID") = frmPersonSelector.PNRs
+                    CType(dgReinBer.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.Item("PersonZuw") = frmPersonSelector.Names
                 End If
             End If
         End If

@@ -126,6 +126,7 @@ Namespace Reinigungsmanagement
                             Dim AllData As DataTable = Reinigung.FMReinigungLayer.GetPublishAllInfo(m_ds, GesId, CStr(VersionID))
                             _lastData = AllData
                             PublishData(AllData.Select)
+                            m_ds.CloseConnection()
                         End If
 
                     End If
@@ -480,7 +481,7 @@ Namespace Reinigungsmanagement
 
                 Next
 
-                m_PManager.PublishInformation("Eigenschaftenfärbung", "ReinMan", Nothing, Nothing)
+                m_PManager.PublishInformation("Eigenschaftenfärbung", "REINMan", Nothing, Nothing)
 
             Catch ex As Exception
                 LogHandler.LogError(GetType(ReinDataProvider), "Fehler beim publizieren der Daten Reinigungsmanagement.", ex)

@@ -29,6 +29,11 @@ Public Class MasterDataTests
             Assert.Equal("20270101", h.Scalar("SELECT DATUM FROM T_RAUM_GRUNDREINIGUNG WHERE BESCHREIBUNG='Glas'"))
 
             TestHost.EditCell(g.dgGRein, "colBeschr", 1, "Boden")
+            g.txtRein.Text = "Decke"
+            Assert.False(g.cmdAddRein.Enabled)
+            d = Dialogs.Handle(Sub(f) f.Close(), Sub() TestHost.ClickCell(g.dgGRein, "colDelete", 0))
+            Assert.Equal({"Bitte speichern oder verwerfen Sie zuerst Ihre Änderungen!"}, d.Texts)
+            Assert.Equal("Boden", g.dgGRein.Rows(1).Cells("colBeschr").Value)
             g.cmdCancel.PerformClick()
             Assert.Equal("Fenster", g.dgGRein.Rows(1).Cells("colBeschr").Value)
 
@@ -78,8 +83,13 @@ Public Class MasterDataTests
             Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA_COND_KAT"))
             Assert.Equal(0L, h.Scalar("SELECT COUNT(*) FROM T_REINBER_ZUSATZ"))
 
-            f.cmdClose.PerformClick()
+            TestHost.EditCell(f.dgFirmen, "colFFirma", TestHost.RowOf(f.dgFirmen, "colFFirma", "Blitz AG"), New String("X"c, 101))
+            d = Dialogs.Answer(Sub() f.cmdClose.PerformClick(), "No", "OK")
+            Assert.StartsWith("Fehler beim Speichern der Änderungen!", d.Texts(1))
+            Assert.False(f.IsDisposed)
+            Dialogs.Answer(Sub() f.cmdClose.PerformClick(), "Yes")
             Assert.True(f.IsDisposed)
+            Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_REIN_FIRMA WHERE NAME='Blitz AG'"))
             Assert.Equal("Flur", h.Form.Plugin.cmbReinkat.Text)
         End Using
     End Sub
@@ -185,7 +195,7 @@ Public Class MasterDataTests
             d = Dialogs.Answer(Sub() k.cmdClose.PerformClick(), "No")
             Assert.Single(d.Texts)
             Assert.True(k.IsDisposed)
-            Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_REINKAT WHERE REINKAT_BEZ='Büro'"))
+            Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_REINKAT WHERE REINKAT_BEZ='Büro neu'"))
         End Using
     End Sub
 
@@ -204,6 +214,7 @@ Public Class MasterDataTests
             Assert.Equal({"Reinigungsbereich erfolgreich angelegt!"}, d.Texts)
             Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_REINBER b JOIN T_REINBER_ZUSATZ z ON z.REINBER_ID=b.REINBER_ID WHERE b.REINBER_BEZ='Glanz' AND b.OBJ_KEY='123456-789' AND z.FIRMA_ID=1 AND z.COND_ID=1"))
             Assert.Equal(2, r.dgReinBer.Rows.Count)
+            DirectCast(r.dgReinBer.DataSource, DataTable).DefaultView.Sort = "REINBER_BEZ"
 
             Dim nord As Integer = TestHost.RowOf(r.dgReinBer, "colReinBer", "Nord")
             TestHost.EditCell(r.dgReinBer, "colReinBer", nord, "Süd")

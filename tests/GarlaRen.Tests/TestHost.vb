@@ -69,6 +69,23 @@ Public Class TestHost
         Return Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(Column).Value, Value)).Index
     End Function
 
+    ''' <summary>
+    ''' Runs Action with the database unreachable, as when its server fails, and returns the texts of
+    ''' the dialogs it opens: each is closed, and a message box brings the database back.
+    ''' </summary>
+    Public Function WhileDatabaseDown(ByVal Action As Action) As List(Of String)
+        Db.CloseConnection()
+        Db.Connection.ConnectionString = Connection & ";Database=garlaren_missing"
+        Try
+            Return Dialogs.Handle(Sub(f)
+                                      If f.GetType().Name = "MessageBoxForm" Then Db.Connection.ConnectionString = Connection
+                                      f.Close()
+                                  End Sub, Action).Texts
+        Finally
+            Db.Connection.ConnectionString = Connection
+        End Try
+    End Function
+
     Public Function Scalar(ByVal Sql As String) As Object
         Dim t As DataTable = Db.RunQuery(Sql)
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))

@@ -44,6 +44,8 @@ Public Class ZuweiReinTests
         Using f As New Host.HostForm(IO.Path.Combine(TestHost.SampleDir, "123456-789_EG.xml"))
             f.Show()
             Assert.True(f.Plugin.lblNoDataSource.Visible)
+            Assert.Empty(Dialogs.Answer(Sub() f.OpenPlan(IO.Path.Combine(TestHost.SampleDir, "123456-789_OG.xml")), "OK").Texts)
+            Assert.True(f.Plugin.lblNoDataSource.Visible)
         End Using
     End Sub
 
@@ -73,6 +75,12 @@ Public Class ZuweiReinTests
             h.SelectRooms()
             Assert.False(p.panFL.Visible)
             Assert.True(p.lblNotSelected.Visible)
+
+            h.Db.ExcecuteNonQuery("UPDATE T_RAUM_REINIGUNG SET RAUM_REIN_VERSTELLUNGSGRAD=150", Nothing)
+            Dim d = Dialogs.Answer(Sub() h.SelectRooms("0001"), "OK")
+            Assert.StartsWith("Fehler beim Lesen der Zuweisung!", d.Texts.Single())
+            Assert.Equal(-1, p.cmbReinkat.SelectedIndex)
+            Assert.Equal("", p.lblReinZuw.Text)
         End Using
     End Sub
 
@@ -111,6 +119,12 @@ Public Class ZuweiReinTests
     <Fact>
     Public Sub ZuweisungLoeschen_RemovesTheRoomsAssignment()
         Using h As New TestHost(SetupSql:=Data)
+            h.SelectRooms("0001")
+            ' A plan element without a room key, selected after the room, leaves no room to delete.
+            h.Form.Plugin.SelectedGraphElementsChanged(New ISH.ISHCollections.ISHHashArrayList From {New ISH.ISH2DEngine.ISHGraphObjects.ISHGBase("", 0, "TEXT")})
+            Dialogs.Answer(Sub() h.Form.Plugin.cmdZuwLoe.PerformClick(), "OK")
+            Assert.Equal(1L, h.Scalar("SELECT COUNT(*) FROM T_RAUM_REINIGUNG"))
+
             h.SelectRooms("0001")
             Dim d = Dialogs.Answer(Sub() h.Form.Plugin.cmdZuwLoe.PerformClick(), "OK")
             Assert.Equal({"Reinigungen wurden erfolgreich gelöscht!"}, d.Texts)
@@ -184,6 +198,26 @@ Public Class ZuweiReinTests
             Assert.True(h.Form.Plugin.cmdAutomZuw.Visible)
             Assert.Equal("Liegenschaft: 123456" & vbCrLf & "Objekt: " & vbCrLf & "Geschoss: 123456-789-001", Dialogs.ShownText("lblInfo", Sub() h.Form.Plugin.cmdAutomZuw.PerformClick()))
             Assert.Equal(2, h.Form.Plugin.cmbVersion.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseFailureWhileLoading_IsReported_AndTheScreensStayUsable()
+        Using h As New TestHost(SetupSql:=Data)
+            Dim p As ZuweiRein = h.Form.Plugin
+            Global.GarlaRen.My.Settings.RVersion = -1
+            Dim texts As List(Of String) = h.WhileDatabaseDown(Sub() p.cmdAutomZuw.PerformClick())
+            p.cmbVersion.SelectedValue = 2
+            Assert.Equal(2, Global.GarlaRen.My.Settings.RVersion)
+
+            h.SelectRooms("0001")
+            texts.AddRange(h.WhileDatabaseDown(Sub() p.cmdRaumGrundRein.PerformClick()))
+            texts.AddRange(h.WhileDatabaseDown(Sub() p.cmdReinKat.PerformClick()))
+            p.cmdReinBer.PerformClick()
+            Dim r As ucVer_ReinBer = p.panMain.Controls.OfType(Of ucVer_ReinBer)().Single()
+            texts.AddRange(h.WhileDatabaseDown(Sub() r.cmbObjekt.SelectedValue = "000"))
+            Assert.Equal({"Automatische Zuweisung", "Fehler beim Laden der Versionen!", "Fehler beim Laden der Grundreinigungen!",
+                          "Fehler beim Laden der Reinigungskategorien!", "Fehler beim Laden der Reinigungsbereiche!"}, texts.Select(Function(t) t.Split(ControlChars.Cr)(0)))
         End Using
     End Sub
 
