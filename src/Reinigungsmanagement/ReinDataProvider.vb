@@ -123,7 +123,7 @@ Namespace Reinigungsmanagement
                         ' it had. Colouring and labelling are still notified below.
                         If AllowRead = True Then
                             m_ds.OpenConnection()
-                            Dim AllData As DataTable = Reinigung.FMReinigungLayer.GetPublishAllInfo(m_ds, GesId, CStr(VersionID))
+                            Dim AllData As DataTable = Reinigung.FMReinigungLayer.GetPublishAllInfo(m_ds, GesId, VersionID)
                             _lastData = AllData
                             PublishData(AllData.Select)
                             m_ds.CloseConnection()
@@ -170,9 +170,9 @@ Namespace Reinigungsmanagement
                         Dim dt As DataTable = FMVersionLayer.GetVersionBestandByBerIdAndRKVId(m_ds, 5, aFloorId.Substring(0, 6))
                         ' The policy is resolved per floor, so one floor of a document can be
                         ' published while another is refused.
-                        Dim CurSecPolKey = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(ReinCategory, aFloorId)
+                        Dim CurSecPol = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(ReinCategory, aFloorId)
 
-                        m_Log.Debug($"ReinDataProvider - Doc Policy: {CurSecPolKey.ToString}")
+                        m_Log.Debug($"ReinDataProvider - Doc Policy: {CurSecPol.ToString}")
 
                         For Each dr As DataRow In dt.Rows
                             ' BESTAND can be DBNull. Comparing DBNull with True would throw and
@@ -183,7 +183,7 @@ Namespace Reinigungsmanagement
                                     ' one document add up instead of wiping each other. Each
                                     ' allowed call still overwrites _lastData, so it only
                                     ' remembers the last floor read.
-                                    PublishAllInternal(CInt(dr("ID")), CurSecPolKey.AllowRead, False, aFloorId)
+                                    PublishAllInternal(CInt(dr("ID")), CurSecPol.AllowRead, False, aFloorId)
                                 End If
                             End If
                         Next
@@ -215,7 +215,6 @@ Namespace Reinigungsmanagement
                 Dim keyname As String
                 Dim elementproperties As Dictionary(Of String, ISH.PropertyValue)
                 Dim PropVal As ISH.PropertyValue
-                Dim emptyDataText As String = RemarkNoData
 
                 ' Every item must be a DataRow. PublishAllInternal passes DataTable.Select, which
                 ' returns all rows of the table as a DataRow array.
@@ -274,7 +273,7 @@ Namespace Reinigungsmanagement
 
                     If IsDBNull(row.Item("REINKAT_BEZ")) Then
                         PropVal = New PropertyValue("REINBer", _
-                                           emptyDataText, _
+                                           RemarkNoData, _
                                            "Bereich", _
                                            ReinCategory, _
                                            "", _
@@ -283,7 +282,7 @@ Namespace Reinigungsmanagement
 
                         'Kategorie 21_809, 22_919
                         PropVal = New PropertyValue("REINKat", _
-                                               emptyDataText, _
+                                               RemarkNoData, _
                                                "Kategorie", _
                                                ReinCategory, _
                                                "", _
@@ -292,7 +291,7 @@ Namespace Reinigungsmanagement
 
                         'Intervall 21_809, 22_919
                         PropVal = New PropertyValue("REINInt", _
-                                               emptyDataText, _
+                                               RemarkNoData, _
                                                "Intervall", _
                                                ReinCategory, _
                                                "", _
@@ -301,7 +300,7 @@ Namespace Reinigungsmanagement
 
                         'Einheit 21_809, 22_919
                         PropVal = New PropertyValue("REINIntEinheit", _
-                                               emptyDataText, _
+                                               RemarkNoData, _
                                                "Einheit", _
                                                ReinCategory, _
                                                "", _
@@ -311,7 +310,7 @@ Namespace Reinigungsmanagement
 
                         'Nebenreinigungintervall 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenIntervall", _
-                                               emptyDataText & "", _
+                                               RemarkNoData, _
                                                "Nebenreinigungintervall", _
                                                ReinCategory, _
                                                "", _
@@ -320,7 +319,7 @@ Namespace Reinigungsmanagement
 
                         'Nebenreinigungsdauer 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenDauer", _
-                                               emptyDataText & "", _
+                                               RemarkNoData, _
                                                "Nebenreinigungsdauer", _
                                                ReinCategory, _
                                                "", _
@@ -329,7 +328,7 @@ Namespace Reinigungsmanagement
 
                         'Nebenreinigung 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenreinigung", _
-                                               emptyDataText & "", _
+                                               RemarkNoData, _
                                                "Nebenreinigung", _
                                                ReinCategory, _
                                                "", _
@@ -338,7 +337,7 @@ Namespace Reinigungsmanagement
 
                         'Zuschlag 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenZuschlag", _
-                                               emptyDataText & "", _
+                                               RemarkNoData, _
                                                "Zuschlag", _
                                                ReinCategory, _
                                                "", _
@@ -347,7 +346,7 @@ Namespace Reinigungsmanagement
 
                         'Verstellungsgrad 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenVerstellungsgrad", _
-                                               emptyDataText & "", _
+                                               RemarkNoData, _
                                                "Verstellungsgrad", _
                                                ReinCategory, _
                                                "", _
@@ -361,7 +360,7 @@ Namespace Reinigungsmanagement
 
                         'Bereich 21_809, 22_919
                         PropVal = New PropertyValue("REINBer", _
-                                               row.Item("REINBER_BEZ").ToString & "", _
+                                               row.Item("REINBER_BEZ").ToString, _
                                                "Bereich", _
                                                ReinCategory, _
                                                "", _
@@ -370,7 +369,7 @@ Namespace Reinigungsmanagement
 
                         'Kategorie 21_809, 22_919
                         PropVal = New PropertyValue("REINKat", _
-                                               row.Item("REINKAT_BEZ").ToString & "", _
+                                               row.Item("REINKAT_BEZ").ToString, _
                                                "Kategorie", _
                                                ReinCategory, _
                                                "", _
@@ -388,7 +387,7 @@ Namespace Reinigungsmanagement
 
                         'Einheit 21_809, 22_919
                         PropVal = New PropertyValue("REINIntEinheit", _
-                                               row.Item("RAUM_REIN_INT_EINHEIT").ToString & "", _
+                                               row.Item("RAUM_REIN_INT_EINHEIT").ToString, _
                                                "Einheit", _
                                                ReinCategory, _
                                                "", _
@@ -415,7 +414,7 @@ Namespace Reinigungsmanagement
 
                         'Nebenreinigung 21_809, 22_919
                         PropVal = New PropertyValue("REINNebenreinigung", _
-                                               row.Item("RAUM_REIN_INTN_BESCHREIBUNG").ToString & "", _
+                                               row.Item("RAUM_REIN_INTN_BESCHREIBUNG").ToString, _
                                                "Nebenreinigung", _
                                                ReinCategory, _
                                                "", _
@@ -512,7 +511,7 @@ Namespace Reinigungsmanagement
             End Get
         End Property
 
-        Public ReadOnly Property SupportsPulishAll() As Boolean Implements ISH.XMLStructure.IElementsDataProvider.SupportsPublishAll
+        Public ReadOnly Property SupportsPublishAll() As Boolean Implements ISH.XMLStructure.IElementsDataProvider.SupportsPublishAll
             Get
                 Return True
             End Get
