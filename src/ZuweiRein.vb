@@ -135,7 +135,7 @@ Public Class ZuweiRein
         End Get
     End Property
 
-    Private Sub FLMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ZuweiRein_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         InitializeControlState()
 
@@ -250,10 +250,10 @@ Public Class ZuweiRein
         cmbNebenReindauer.SelectedIndex = 0
         cmbNebenReindauerEinh.SelectedIndex = 0
         ' This is called once so the labels are placed before the first real resize event.
-        FLMain_Resize(Me, New System.EventArgs)
+        ZuweiRein_Resize(Me, New System.EventArgs)
     End Sub
 
-    Private Sub FLMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub ZuweiRein_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The label is centred horizontally. Example: a panel width of 591 and a label width of
         ' 240 give an x of about 175.
         lblNoDataSource.Location = New Point(panMain.Width / 2 - lblNoDataSource.Width / 2, panFL.Height / 2)
