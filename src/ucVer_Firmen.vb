@@ -117,7 +117,7 @@ Public Class ucVer_Firmen
                             ' Write access to documents needs AllowWrite and ownership of the firm
                             ' row, or a group level of 100 or below. Any other reader gets
                             ' read-only access.
-                            Dim DocMag As New ISH.BLL.LROOE.FDoc(m_datasource, m_PlugInManager, 100, 102, _ID, (_secpol.AllowWrite And RowUIDEqualsUID(e.RowIndex)) Or _secpol.GroupLevel <= 100)
+                            Dim DocMag As New ISH.BLL.LROOE.FDoc(m_datasource, m_PlugInManager, ZuweiRein.ReinDocCat, 102, _ID, (_secpol.AllowWrite And RowUIDEqualsUID(e.RowIndex)) Or _secpol.GroupLevel <= 100)
                             ZuweiRein.SetDocServerProperties(DocMag)
                             DocMag.ShowAZColumn = False
                             DocMag.Text = "Dokumente - Reinigungsfirmen"

@@ -154,7 +154,7 @@ Public Class ucVer_Kat
                     If secpol.AllowRead OrElse secpol.AllowWrite Then
                         ' For example, property "L7" and category 12 give "L7--12".
                         Dim docheader As String = LiegId + "--" & dgKat.Rows(e.RowIndex).Cells(colID.Name).Value
-                        Dim frmDoc As New FDoc(m_datasource, m_PlugInManager, 100, 101, docheader, secpol.AllowWrite)
+                        Dim frmDoc As New FDoc(m_datasource, m_PlugInManager, ZuweiRein.ReinDocCat, ZuweiRein.ReinDocWord_Kat, docheader, secpol.AllowWrite)
                         ZuweiRein.SetDocServerProperties(frmDoc)
                         frmDoc.ShowAZColumn = False
                         frmDoc.Text = "Dokumente - Reinigungskategorien"

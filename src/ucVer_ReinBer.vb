@@ -565,7 +565,7 @@ Public Class ucVer_ReinBer
                         'Falls OK ist, öffnen des Fremddokument-Fensters
                         'Dokumenten-Formular anzeigen
                         Dim strGeoObjid As String = strObjId & "--" & dgReinBer.Rows(e.RowIndex).Cells(colReinBerID.Name).Value
-                        Dim frmFDoc As New FDoc(m_datasource, m_PlugInManager, 100, 102, strGeoObjid, secpolOE.AllowWrite)
+                        Dim frmFDoc As New FDoc(m_datasource, m_PlugInManager, ZuweiRein.ReinDocCat, ZuweiRein.ReinDocWord_Ber, strGeoObjid, secpolOE.AllowWrite)
                         ZuweiRein.SetDocServerProperties(frmFDoc)
                         frmFDoc.ShowAZColumn = False
                         frmFDoc.Text = "Dokumente - Reinigungsbereiche"
