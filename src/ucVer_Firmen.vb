@@ -136,55 +136,54 @@ Public Class ucVer_Firmen
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
             m_datasource.OpenConnection()
-            Dim strthedafirma_update As String = "UPDATE T_REIN_FIRMA Set Name=@name, Beschreibung=@besch, extern=@extern, changedate=@changedt, changeuid=@uid WHERE ID=@id"
-            Dim strthedafirma_delete As String = "DELETE FROM T_REIN_FIRMA WHERE ID=@id"
+            Dim strFirma_update As String = "UPDATE T_REIN_FIRMA Set Name=@name, Beschreibung=@besch, extern=@extern, changedate=@changedt, changeuid=@uid WHERE ID=@id"
+            Dim strFirma_delete As String = "DELETE FROM T_REIN_FIRMA WHERE ID=@id"
 
-            Dim strthedafirma_cond_delete As String = "DELETE FROM T_REIN_FIRMA_COND WHERE FIRMA_ID=@id"
-            Dim strthedafirma_cond_kat_delete As String = "DELETE FROM T_REIN_FIRMA_COND_KAT WHERE FIRMA_ID=@id"
-            Dim strthedafirma_rein_zus_delete As String = "DELETE FROM T_REINBER_ZUSATZ WHERE FIRMA_ID=@id"
+            Dim strFirma_cond_delete As String = "DELETE FROM T_REIN_FIRMA_COND WHERE FIRMA_ID=@id"
+            Dim strFirma_cond_kat_delete As String = "DELETE FROM T_REIN_FIRMA_COND_KAT WHERE FIRMA_ID=@id"
+            Dim strFirma_rein_zus_delete As String = "DELETE FROM T_REINBER_ZUSATZ WHERE FIRMA_ID=@id"
 
-            Dim thedbcmd = m_datasource.Connection.CreateCommand
-            thedbcmd.Parameters.Clear()
-            For Each thedarow As DataRow In m_dtFirmen.Rows
+            Dim cmd = m_datasource.Connection.CreateCommand
+            cmd.Parameters.Clear()
+            For Each dr As DataRow In m_dtFirmen.Rows
                 ' Parameters are cleared for every row so no values carry over from the previous
                 ' row.
-                thedbcmd.Parameters.Clear()
-                Select Case thedarow.RowState
+                cmd.Parameters.Clear()
+                Select Case dr.RowState
                     Case DataRowState.Deleted 'Löschen
                         ' A deleted row throws when its current version is read, so the ID must
                         ' come from the Original version.
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("@id", thedarow("id", DataRowVersion.Original)))
-                        thedbcmd.CommandText = strthedafirma_delete
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("@id", dr("id", DataRowVersion.Original)))
+                        cmd.CommandText = strFirma_delete
                         ' The same @id parameter stays on the command for all four deletes.
                         ' Conditions, condition categories and additional entries of the firm go
                         ' with it.
-                        thedbcmd.ExecuteNonQuery()
+                        cmd.ExecuteNonQuery()
 
                         'Konditionen löschen aufräumen
-                        thedbcmd.CommandText = strthedafirma_cond_delete
-                        thedbcmd.ExecuteNonQuery()
+                        cmd.CommandText = strFirma_cond_delete
+                        cmd.ExecuteNonQuery()
                         'Konditionskategorien aufräumen
-                        thedbcmd.CommandText = strthedafirma_cond_kat_delete
-                        thedbcmd.ExecuteNonQuery()
+                        cmd.CommandText = strFirma_cond_kat_delete
+                        cmd.ExecuteNonQuery()
 
-                        thedbcmd.CommandText = strthedafirma_rein_zus_delete
-                        thedbcmd.ExecuteNonQuery()
+                        cmd.CommandText = strFirma_rein_zus_delete
+                        cmd.ExecuteNonQuery()
                     Case DataRowState.Modified 'Bearbeitet
-                        Dim strDBStatement As String = strthedafirma_update
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("name", thedarow("name")))
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("besch", thedarow("beschreibung")))
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("extern", thedarow("Extern")))
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changedt", Format(Now, My.Resources.DBDateFormat)))
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("name", dr("name")))
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("besch", dr("beschreibung")))
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("extern", dr("Extern")))
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("changedt", Format(Now, My.Resources.DBDateFormat)))
                         ' ChangeUID keeps the value stored in the row and is not replaced by the
                         ' current user.
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("uid", thedarow("changeuid")))
-                        thedbcmd.Parameters.Add(m_datasource.GetNewParameter("id", thedarow("id")))
-                        thedbcmd.CommandText = strDBStatement
-                        thedbcmd.ExecuteNonQuery()
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("uid", dr("changeuid")))
+                        cmd.Parameters.Add(m_datasource.GetNewParameter("id", dr("id")))
+                        cmd.CommandText = strFirma_update
+                        cmd.ExecuteNonQuery()
 
                 End Select
             Next
-            thedbcmd.Dispose()
+            cmd.Dispose()
             ' This runs only after every row was written. On an exception it is skipped, so the
             ' row states and the Save button stay pending.
             m_dtFirmen.AcceptChanges()
@@ -208,18 +207,18 @@ Public Class ucVer_Firmen
     Private Sub cmdAddFirma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFirma.Click
         Try
             m_datasource.OpenConnection()
-            Dim thedbcmd As Data.Common.DbCommand = m_datasource.Connection.CreateCommand
-            thedbcmd.CommandText = "INSERT INTO T_REIN_FIRMA (Name,Beschreibung,Extern,CreateDate,ChangeDate,ChangeUID) VALUES (@name,@beschr,@extern,@createdate,@changedate,@changeuid)"
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("name", txtName.Text))
+            Dim cmd As Data.Common.DbCommand = m_datasource.Connection.CreateCommand
+            cmd.CommandText = "INSERT INTO T_REIN_FIRMA (Name,Beschreibung,Extern,CreateDate,ChangeDate,ChangeUID) VALUES (@name,@beschr,@extern,@createdate,@changedate,@changeuid)"
+            cmd.Parameters.Add(m_datasource.GetNewParameter("name", txtName.Text))
             ' Line breaks in the description are stored as ";".
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("beschr", txtBeschreibung.Text.Replace(vbCrLf, ";")))
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("extern", chkIntExtFirma.Checked))
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("createdate", Format(Now, My.Resources.DBDateFormat)))
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changedate", Format(Now, My.Resources.DBDateFormat)))
+            cmd.Parameters.Add(m_datasource.GetNewParameter("beschr", txtBeschreibung.Text.Replace(vbCrLf, ";")))
+            cmd.Parameters.Add(m_datasource.GetNewParameter("extern", chkIntExtFirma.Checked))
+            cmd.Parameters.Add(m_datasource.GetNewParameter("createdate", Format(Now, My.Resources.DBDateFormat)))
+            cmd.Parameters.Add(m_datasource.GetNewParameter("changedate", Format(Now, My.Resources.DBDateFormat)))
             ' The creator becomes the owner that the edit and delete checks compare against.
-            thedbcmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", LROOESecurityProvider.CurrentUser.ID))
-            thedbcmd.ExecuteNonQuery()
-            thedbcmd.Dispose()
+            cmd.Parameters.Add(m_datasource.GetNewParameter("changeuid", LROOESecurityProvider.CurrentUser.ID))
+            cmd.ExecuteNonQuery()
+            cmd.Dispose()
             m_datasource.CloseConnection()
             MsgBox("Firma erfolgreich angelegt!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Firma anlegen...")
             FillFirmList()
@@ -272,11 +271,11 @@ Public Class ucVer_Firmen
 
     Private Sub dgFirmen_CellBeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgFirmen.CellBeginEdit
         If e.RowIndex >= 0 Then
-            Dim LowID As String = dgFirmen.Rows(e.RowIndex).Cells(colChangeUID.Name).Value
+            Dim RowChangeUID As String = dgFirmen.Rows(e.RowIndex).Cells(colChangeUID.Name).Value
             ' Only users with a group level above 100 are checked. They may edit only rows whose
             ' ChangeUID equals their ID as a string.
             If m_secpol.GroupLevel > 100 Then
-                If LROOESecurityProvider.CurrentUser.ID.ToString <> LowID Then
+                If LROOESecurityProvider.CurrentUser.ID.ToString <> RowChangeUID Then
                     MsgBox("Keine Berechtigung zum Ändern der Daten dieser Firma!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Berechtigung...")
                     e.Cancel = True
                 End If
@@ -301,8 +300,7 @@ Public Class ucVer_Firmen
     End Function
 
     Private Function RowUIDEqualsUID(ByVal RowIndex As Integer) As Boolean
-        Dim ExContent As Integer = RowUID(RowIndex)
-        Return (ExContent = LROOESecurityProvider.CurrentUser.ID)
+        Return (RowUID(RowIndex) = LROOESecurityProvider.CurrentUser.ID)
     End Function
 
     ''' <summary>
