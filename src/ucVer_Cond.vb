@@ -16,7 +16,7 @@ Public Class ucVer_Cond
     ''' Holds the ID of the selected or newly added condition; FillCondKat filters COND_ID by it and
     ''' CreateCondKat inserts with it.
     ''' </summary>
-    Private m_CondKatId As Integer
+    Private m_CondId As Integer
     Private m_dtConds As DataTable
     Private m_dtCondsChanged As Boolean = False
     Private m_dtCondKat As DataTable
@@ -275,7 +275,7 @@ Public Class ucVer_Cond
             cmd.CommandText = "SELECT Max(ID) FROM T_REIN_FIRMA_COND"
             ' The highest ID is taken as the new condition's ID, so its category rows are created
             ' under it.
-            m_CondKatId = CInt(cmd.ExecuteScalar)
+            m_CondId = CInt(cmd.ExecuteScalar)
 
             ' CreateCondKat disposes the passed command and closes the connection itself; cmd must
             ' not be used afterwards.
@@ -294,7 +294,7 @@ Public Class ucVer_Cond
     Private Sub dgCond_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgCond.SelectionChanged
         If dgCond.SelectedCells.Count > 0 Then
             ' Uses the row of the first selected cell; the ID comes from the hidden colID column.
-            m_CondKatId = CInt(dgCond.Rows(dgCond.SelectedCells.Item(0).RowIndex).Cells(colID.Name).Value)
+            m_CondId = CInt(dgCond.Rows(dgCond.SelectedCells.Item(0).RowIndex).Cells(colID.Name).Value)
 
             FillCondKat()
 
@@ -335,7 +335,7 @@ Public Class ucVer_Cond
 
             Dim cmd As IDbCommand = m_datasource.Connection.CreateCommand
 
-            Dim sQuery As String = "SELECT T_REIN_FIRMA_COND_KAT.*, T_REINKAT.REINKAT_BEZ, ixUser.Name as UNAME FROM T_REIN_FIRMA_COND_KAT LEFT JOIN T_REINKAT ON T_REINKAT.REINKAT_ID=T_REIN_FIRMA_COND_KAT.KAT_ID LEFT JOIN ixUser ON T_REIN_FIRMA_COND_KAT.ChangeUID = Convert(varchar,ixUser.ID)  WHERE FIRMA_ID=" & m_FirmaId & " AND COND_ID=" & m_CondKatId
+            Dim sQuery As String = "SELECT T_REIN_FIRMA_COND_KAT.*, T_REINKAT.REINKAT_BEZ, ixUser.Name as UNAME FROM T_REIN_FIRMA_COND_KAT LEFT JOIN T_REINKAT ON T_REINKAT.REINKAT_ID=T_REIN_FIRMA_COND_KAT.KAT_ID LEFT JOIN ixUser ON T_REIN_FIRMA_COND_KAT.ChangeUID = Convert(varchar,ixUser.ID)  WHERE FIRMA_ID=" & m_FirmaId & " AND COND_ID=" & m_CondId
             m_dtCondKat = m_datasource.RunQuery(sQuery)
 
 
@@ -361,7 +361,7 @@ Public Class ucVer_Cond
     End Sub
 
     ''' <summary>
-    ''' Writes one T_REIN_FIRMA_COND_KAT row per category for m_FirmaId and m_CondKatId, all with
+    ''' Writes one T_REIN_FIRMA_COND_KAT row per category for m_FirmaId and m_CondId, all with
     ''' the price in txtPM2. A failure is passed on to the caller, which reports it.
     ''' </summary>
     Private Sub CreateCondKat(ByVal tCmd As IDbCommand)
@@ -373,7 +373,7 @@ Public Class ucVer_Cond
 
             dtKat = m_datasource.RunQuery("SELECT REINKAT_ID FROM T_REINKAT")
 
-            Dim sQuery As String = "INSERT INTO T_REIN_FIRMA_COND_KAT (FIRMA_ID,COND_ID,KAT_ID,PM2,ChangeDate,ChangeUID) VALUES (" & m_FirmaId & "," & m_CondKatId & ",@katid,@pm2,'" & Format(Now, My.Resources.DBDateFormat) & "','" & LROOESecurityProvider.CurrentUser.ID & "')"
+            Dim sQuery As String = "INSERT INTO T_REIN_FIRMA_COND_KAT (FIRMA_ID,COND_ID,KAT_ID,PM2,ChangeDate,ChangeUID) VALUES (" & m_FirmaId & "," & m_CondId & ",@katid,@pm2,'" & Format(Now, My.Resources.DBDateFormat) & "','" & LROOESecurityProvider.CurrentUser.ID & "')"
 
             cmd.Parameters.Add(m_datasource.GetNewParameter("pm2", txtPM2.Text))
 
